@@ -1,0 +1,784 @@
+Imports System.Security.Cryptography
+Imports System.Text
+Imports System.Data
+Imports system.Data.OleDb
+Imports system.IO
+Imports system.Drawing.Printing
+Imports Microsoft.Win32
+
+Public Class ClassSF
+    'Klassenbewegung für Diverses
+
+#Region "Daten"
+    'Umwandeln
+    Private i1 As Integer
+    Private i2 As Integer
+    Private i3 As Single
+    Private i4 As Integer
+    Private s1 As String
+    Private s2 As String
+    Private s3 As String
+    Private s4 As String
+    Private s5 As String
+    Private s6 As String
+    Private s7 As String
+    Private s8 As String
+    Private s9 As String
+    Private s10 As String
+    Private s11 As String
+    Private s12 As String
+    Private s13 As String
+    Private s14 As String
+    Private s15 As String
+    Private s16 As String
+    Private s17 As String
+    'Umwandeln
+    Private bool1
+    Private bool2
+    Private bool3
+    Private bool4
+    Private bool5
+    Private bool6
+    Private bool7
+    Private bool8
+#End Region
+
+#Region "Property"
+    Public Property ProgrammWort() As Integer
+        Get
+            Return i1
+        End Get
+        Set(ByVal Value As Integer)
+            i1 = Value
+        End Set
+    End Property
+
+    Public Property TrialTage() As Integer
+        Get
+            Return i2
+        End Get
+        Set(ByVal Value As Integer)
+            i2 = Value
+        End Set
+    End Property
+
+    Public Property preis() As Single
+        Get
+            Return i3
+        End Get
+        Set(ByVal Value As Single)
+            i3 = Value
+        End Set
+    End Property
+
+    Public Property WartezeitStartfenster() As Integer
+        Get
+            Return i4
+        End Get
+        Set(ByVal Value As Integer)
+            i4 = Value
+        End Set
+    End Property
+
+    Public Property ProgrammName() As String
+        Get
+            Return s1
+        End Get
+        Set(ByVal Value As String)
+            s1 = Value
+        End Set
+    End Property
+
+    Public Property ProgrammVersion() As String
+        Get
+            Return s2
+        End Get
+        Set(ByVal Value As String)
+            s2 = Value
+        End Set
+    End Property
+
+    Public Property ProgrammExtension() As String
+        Get
+            Return s3
+        End Get
+        Set(ByVal Value As String)
+            s3 = Value
+        End Set
+    End Property
+
+    Public Property PfadProgramm() As String
+        Get
+            Return s4
+        End Get
+        Set(ByVal Value As String)
+            s4 = Value
+        End Set
+    End Property
+
+    Public Property PfadEigeneDateien() As String
+        Get
+            Return s5
+        End Get
+        Set(ByVal Value As String)
+            s5 = Value
+        End Set
+    End Property
+
+    Public Property PfadEigeneBilder() As String
+        Get
+            Return s6
+        End Get
+        Set(ByVal Value As String)
+            s6 = Value
+        End Set
+    End Property
+
+    Public Property PfadTemp() As String
+        Get
+            Return s7
+        End Get
+        Set(ByVal Value As String)
+            s7 = Value
+        End Set
+    End Property
+
+    Public Property PfadCurrent() As String
+        Get
+            Return s8
+        End Get
+        Set(ByVal Value As String)
+            s8 = Value
+        End Set
+    End Property
+
+    Public Property PfadDaten() As String
+        Get
+            Return s9
+        End Get
+        Set(ByVal Value As String)
+            s9 = Value
+            If Directory.Exists(s9) = False Then
+                Directory.CreateDirectory(s9)
+            End If
+        End Set
+    End Property
+
+    Public Property PfadDatenBackup() As String
+        Get
+            Return s10
+        End Get
+        Set(ByVal Value As String)
+            s10 = Value
+            If Directory.Exists(s10) = False Then
+                Directory.CreateDirectory(s10)
+            End If
+        End Set
+    End Property
+
+    Public Property ProgrammRegKey() As String
+        Get
+            Return s11
+        End Get
+        Set(ByVal Value As String)
+            s11 = Value
+            If Directory.Exists(s11) = False Then
+                Directory.CreateDirectory(s11)
+            End If
+        End Set
+    End Property
+
+    Public Property FileSelect() As String
+        Get
+            Return s12
+        End Get
+        Set(ByVal Value As String)
+            s12 = Value
+        End Set
+    End Property
+
+    Public Property FileStandard() As String
+        Get
+            Return s13
+        End Get
+        Set(ByVal Value As String)
+            s13 = Value
+        End Set
+    End Property
+
+    Public Property LizenzRechnungsnummer() As String
+        Get
+            Return s14
+        End Get
+        Set(ByVal Value As String)
+            s14 = Value
+        End Set
+    End Property
+
+    Public Property LizenzKey() As String
+        Get
+            Return s15
+        End Get
+        Set(ByVal Value As String)
+            s15 = Value
+        End Set
+    End Property
+
+    Public Property LizenzCode() As String
+        Get
+            Return s16
+        End Get
+        Set(ByVal Value As String)
+            s16 = Value
+        End Set
+    End Property
+
+
+    Public Property trial() As Boolean
+        Get
+            Return bool1
+        End Get
+        Set(ByVal Value As Boolean)
+            bool1 = Value
+        End Set
+    End Property
+
+    Public Property trialVorbei() As Boolean
+        Get
+            Return bool2
+        End Get
+        Set(ByVal Value As Boolean)
+            bool2 = Value
+        End Set
+    End Property
+
+    Public Property vollversion() As Boolean
+        Get
+            Return bool3
+        End Get
+        Set(ByVal Value As Boolean)
+            bool3 = Value
+        End Set
+    End Property
+
+    Public Property MeinungSendenNichtAnzeigen() As Boolean
+        Get
+            Return bool4
+        End Get
+        Set(ByVal Value As Boolean)
+            bool4 = Value
+        End Set
+    End Property
+
+    Public Property deutsch() As Boolean
+        Get
+            Return bool5
+        End Get
+        Set(ByVal Value As Boolean)
+            bool5 = Value
+        End Set
+    End Property
+
+    Public Property englisch() As Boolean
+        Get
+            Return bool6
+        End Get
+        Set(ByVal Value As Boolean)
+            bool6 = Value
+        End Set
+    End Property
+
+    Public Property test() As Boolean
+        Get
+            Return bool7
+        End Get
+        Set(ByVal Value As Boolean)
+            bool7 = Value
+        End Set
+    End Property
+
+    Public Property FileImmerSpeichern() As Boolean
+        Get
+            Return bool8
+        End Get
+        Set(ByVal Value As Boolean)
+            bool8 = Value
+        End Set
+    End Property
+
+#End Region
+
+#Region "MeinungsBox, MesseageBox"
+
+    Public Enum MyMessageBox
+        Frage
+        Input
+        Ok
+        FrageAbbruch
+        InputAbbruch
+    End Enum
+
+    Public Function MSG(ByVal titel As String, ByVal frage As String, ByVal art As MyMessageBox) As String
+
+        '->Messages.vb
+
+        '*** Titel und Message ***
+        Dim msg1 As New FrmMsg
+        With msg1
+            .TextTitel.Text = titel
+            .TextBox1.Text = frage
+            '*** Anzeigen ***
+            Select Case art
+                Case MyMessageBox.Frage
+                    .ButtonJa.Visible = True
+                    .ButtonNein.Visible = True
+                    .ButtonOk.Visible = False
+                    .ButtonAbbruch.Visible = False
+                    .TextBoxEingabe.Visible = False
+                Case MyMessageBox.Input
+                    .TextBoxEingabe.Visible = True
+                    .ButtonJa.Visible = False
+                    .ButtonNein.Visible = False
+                    .ButtonOk.Visible = True
+                    .ButtonAbbruch.Visible = False
+                    .TextBoxEingabe.Focus()
+                Case MyMessageBox.Ok
+                    .ButtonJa.Visible = False
+                    .ButtonNein.Visible = False
+                    .ButtonOk.Visible = True
+                    .TextBoxEingabe.Visible = False
+                    .ButtonAbbruch.Visible = False
+                Case MyMessageBox.FrageAbbruch
+                    .ButtonJa.Visible = True
+                    .ButtonNein.Visible = True
+                    .ButtonOk.Visible = False
+                    .TextBoxEingabe.Visible = False
+                    .ButtonAbbruch.Visible = True
+                Case MyMessageBox.InputAbbruch
+                    .TextBoxEingabe.Visible = True
+                    .ButtonJa.Visible = False
+                    .ButtonNein.Visible = False
+                    .ButtonOk.Visible = True
+                    .ButtonAbbruch.Visible = True
+                    .TextBoxEingabe.Focus()
+            End Select
+        End With
+        msg1.ShowDialog()
+
+        '*** Rückgabewert ***
+        Return msg1.TextBoxEingabe.Text
+    End Function
+
+#End Region
+
+#Region "Klassen"
+    'Funktionen, die häufig benutzt werden
+
+    Public ListWerbung As New List(Of ClassWerbung)
+    'Funktion glodale Variablen mit ClassRegistry in Modul Init.vb initialisieren
+
+    Public Sub New()
+
+        Me.PfadCurrent = CurDir()
+        Me.PfadEigeneDateien = Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
+        Me.PfadTemp = Environment.GetFolderPath(System.Environment.SpecialFolder.Templates)
+        Me.PfadEigeneBilder = Environment.GetFolderPath(System.Environment.SpecialFolder.MyPictures)
+
+        'Spracheinstellung
+        If Left(Threading.Thread.CurrentThread.CurrentUICulture.ToString, 2) = "de" Then
+            Me.deutsch = True
+        End If
+
+        If Left(Threading.Thread.CurrentThread.CurrentUICulture.ToString, 2) = "en" Then
+            Me.englisch = True
+        End If
+
+        'Werbung laden
+        Dim werbung As ClassWerbung
+
+        'SYDENOR-Kalender
+        werbung = New ClassWerbung
+        With werbung
+            .Titel = "SYDENOR-Kalender"
+            .Text = "Drucken Sie sich Ihren eigenen Kalender. Wählen Sie aus 50 verschiedenen Kalendertypen aus"
+            .Link = "Mehr..."
+            .Bilddatei = ""
+            .Bild = My.Resources.Werbung1
+        End With
+        Me.ListWerbung.Add(werbung)
+
+        'SYDENOR-Visitenkarte
+        werbung = New ClassWerbung
+        With werbung
+            .Titel = "SYDENOR-Visitenkarte"
+            .Text = "Ihre eigene Visitenkarte mit einfachen Handgriffen selber erstellt"
+            .Link = "Mehr..."
+            .Bilddatei = ""
+            .Bild = My.Resources.Werbung2
+        End With
+        Me.ListWerbung.Add(werbung)
+
+        'SYDENOR-Geburtstagstermine
+        werbung = New ClassWerbung
+        With werbung
+            .Titel = "SYDENOR-Geburtstagstermine"
+            .Text = "Nie mehr einen Termin vergessen"
+            .Link = "Mehr..."
+            .Bilddatei = ""
+            .Bild = My.Resources.Werbung3
+        End With
+        Me.ListWerbung.Add(werbung)
+
+        'SYDENOR-Ordnerlabel
+        werbung = New ClassWerbung
+        With werbung
+            .Titel = "SYDENOR-Ordnerlabel"
+            .Text = "Aktenordner individuell beschriften"
+            .Link = "Mehr..."
+            .Bilddatei = ""
+            .Bild = My.Resources.Werbung4
+        End With
+        Me.ListWerbung.Add(werbung)
+
+        'SYDENOR-Papierdruck
+        werbung = New ClassWerbung
+        With werbung
+            .Titel = "SYDENOR-Papierdruck"
+            .Text = "Lin. und kariertes Papier selber drucken"
+            .Link = "Mehr..."
+            .Bilddatei = ""
+            .Bild = My.Resources.Werbung5
+        End With
+        Me.ListWerbung.Add(werbung)
+
+        'SYDENOR-Dienstplan
+        werbung = New ClassWerbung
+        With werbung
+            .Titel = "SYDENOR-Dienstplan"
+            .Text = "Urlaubs- und Schichtenplanung"
+            .Link = "Mehr..."
+            .Bilddatei = ""
+            .Bild = My.Resources.Werbung6
+        End With
+        Me.ListWerbung.Add(werbung)
+
+    End Sub
+
+    Public Function RecToRecF(ByVal rec As Rectangle) As RectangleF
+        Dim RecF As New RectangleF
+        RecF.X = rec.X
+        RecF.Y = rec.Y
+        RecF.Width = rec.Width
+        RecF.Height = rec.Height
+        Return RecF
+    End Function
+
+    Public Function GetSpeicherMB() As Integer
+        Dim pc As New Diagnostics.PerformanceCounter
+
+        'Zahl ist in MB, daher brauch die Zahl nicht verändert werden
+        pc.CategoryName = "Memory"
+        pc.CounterName = "Available MBytes"
+        Return CInt(pc.NextValue)
+    End Function
+
+    Public Function ZollinMM(ByVal zoll As Single) As Single
+        ZollinMM = zoll * 25.4
+    End Function
+
+    Public Function MMinZoll(ByVal mm As Single) As Single
+        MMinZoll = mm / 25.4
+    End Function
+
+    Public Function recEinpassen(ByVal rec As RectangleF, ByVal size As Size) As RectangleF
+
+        'Seitenverhältnis der Vorlage herausfinden
+        Dim verhaeltnis As Single = size.Width / size.Height
+        If size.Width > rec.Width Then
+            'Breite anpassen und Höhe berechnen
+            size.Width = rec.Width
+            size.Height = CInt(size.Width / verhaeltnis)
+        End If
+
+        If size.Height > rec.Height Then
+            'Höhe anpassen und Breite berechnen
+            size.Height = rec.Height
+            size.Width = CInt(size.Height * verhaeltnis)
+        End If
+
+        rec.X = rec.X + (rec.Width - size.Width) / 2 'in die Mitte setzen
+        rec.Y = rec.Y + (rec.Height - size.Height) / 2 'in die Mitte setzen
+
+        rec.Width = size.Width
+        rec.Height = size.Height
+
+        Return rec
+    End Function
+
+    Public Function FarbeHeller(ByVal farbe As Color, ByVal stärke As Integer) As Color
+        Dim neueFarbe As Color
+        Dim R As Integer = farbe.R + stärke
+        If R > 255 Then R = 255
+        If R < 0 Then R = 0
+        Dim G As Integer = farbe.G + stärke
+        If G > 255 Then G = 255
+        If G < 0 Then G = 0
+        Dim B As Integer = farbe.B + stärke
+        If B > 255 Then B = 255
+        If B < 0 Then B = 0
+        neueFarbe = Color.FromArgb(R, G, B)
+        Return neueFarbe
+    End Function
+
+    Public Function RegistrySet(ByVal RegSub As String, ByVal RegKey As String, ByVal RegValue As String) As Boolean
+        '-> Registry.vb
+
+        'Return True = Key OK
+        'Return False = Key fehlerhaft
+
+        'Schreiben von KeyValuar
+        'RegSub z.B.  SOFTWARE\\Microsoft\\WireLesslan
+        'RegKey z.B.  MeinApplicationName
+        'RegValue z.B.  Berlin
+
+        Dim RKey As RegistryKey
+        RKey = Registry.CurrentUser
+
+        'Program Settings anlage falls nicht vorhanden oder öffnen falls vorhanden
+        RKey = RKey.OpenSubKey(RegSub, True)
+        If RKey Is Nothing Then
+            RKey = Registry.CurrentUser.CreateSubKey(RegSub)
+        End If
+
+        'Keys speichern falls Regestry i.O. ist
+        If Not RKey Is Nothing Then
+            'Regkey anlagen und Wert speichern
+            RKey.SetValue(RegKey, RegValue)
+        Else
+            Return False
+        End If
+
+        'Reg schliessen
+        RKey.Close()
+
+        Return True
+
+    End Function
+
+    Public Function RegistryDelete(ByVal RegSub As String, ByVal RegKey As String, ByVal RegValue As String) As Boolean
+        '-> Registry.vb
+
+        'Löschen eines KeyValuar
+        'RegSub z.B.  SOFTWARE\\Microsoft\\WireLesslan
+        'RegKey z.B.  MeinApplicationName
+        'RegValue z.B.  Berlin
+
+        'Program Settings löschen
+
+        Dim RKey As RegistryKey
+        RKey = Registry.CurrentUser
+
+        'Program Settings anlage falls nicht vorhanden oder öffnen falls vorhanden
+        RKey = RKey.OpenSubKey(RegSub, True)
+        If RKey Is Nothing Then
+            Return False
+        End If
+
+        'Keys speichern falls Regestry i.O. ist
+        If Not RKey Is Nothing Then
+            'Regkey anlagen und Wert speichern
+            Try
+                RKey.DeleteValue(RegKey, RegValue)
+            Catch
+                Return False
+            End Try
+
+        End If
+
+    End Function
+
+    Public Sub MailSendenEasy(ByVal nach As String, ByVal Betreff As String, ByVal Text As String)
+        'Standardmailprogramm starten, wenn korekter Eintrag vorhanden ist
+        Try
+            System.Diagnostics.Process.Start("mailto:" & nach & "?subject=" & Betreff & "&body=" & Text)
+        Catch
+            ' Mail wurde nicht korrekt gesendet
+        End Try
+    End Sub
+
+    Public Sub fehlerLog(ByVal text As String)
+        'Meldung für Protokolldatei aufbereiten
+        text = Today.ToString & " " & Now.TimeOfDay.ToString & vbCrLf & text
+
+        FileOpen(9, sf.PfadProgramm & "\Fehler.log", OpenMode.Append)
+        WriteLine(9, text)
+        FileClose(9)
+    End Sub
+
+    Public Function Lizenz(ByVal ReNr As String, ByVal Key As String, ByVal Code As String) As Boolean
+
+        Dim data As Byte() = Encoding.UTF8.GetBytes("SYDENOR" + ReNr + "Fehlermeldung: ")
+        Dim version As String = My.Application.Info.Version.Major.ToString
+        If Len(version) < 2 Then version = "0" + version
+        Dim text As String = ReNr + Code + My.Application.Info.ProductName + version + "omkh"
+        Dim Pass As Byte() = Encoding.UTF8.GetBytes(text)
+
+        Dim oHMACMD5 As New MACTripleDES(data)
+        Dim hash() As Byte = oHMACMD5.ComputeHash(Pass)
+
+        If Key = BitConverter.ToString(hash).Replace("-", "") Then
+            Return True
+        End If
+
+        Return False
+
+    End Function
+
+    Public Function nachkommaGleichNull(ByVal zahl As Single) As Boolean
+        Dim rest As Single = zahl - Int(zahl)
+
+        If rest = 0 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Public Function bildVerkleinern(ByVal image As Bitmap, ByVal rec As RectangleF) As Bitmap
+        '(Bitmap rec) scannedImage verkleinern
+        Dim k24bit As Bitmap
+
+        Dim verhaeltnis As Single = image.Width / image.Height
+
+        'Frage: Passt die Breite?
+        Dim Hoehe As Single = rec.Width / verhaeltnis
+
+        If Hoehe > rec.Height Then
+            'nein
+            k24bit = New Bitmap(CInt(rec.Width), CInt(rec.Width / verhaeltnis), Imaging.PixelFormat.Format24bppRgb)
+            With Graphics.FromImage(k24bit)
+                .DrawImage(image, 0, 0, k24bit.Width, k24bit.Height)
+            End With
+            Return k24bit
+        End If
+
+        'Passt die Höhe?
+        'nein
+        k24bit = New Bitmap(CInt(rec.Height * verhaeltnis), CInt(rec.Height), Imaging.PixelFormat.Format24bppRgb)
+        With Graphics.FromImage(k24bit)
+            .DrawImage(image, 0, 0, k24bit.Width, k24bit.Height)
+        End With
+        Return k24bit
+
+    End Function
+
+    Public Function rundeAuf(ByVal zahl As Single) As Integer
+        Dim wert As Integer = CInt(zahl)
+        If zahl > wert Then
+            'Aufrunden
+            wert = wert + 1
+        End If
+        Return wert
+    End Function
+
+    Public Function pixelInMillimeter(ByVal pixel As Single, ByVal dpi As Single) As Double
+        Return pixel * dpi / 25.4
+    End Function
+
+    Public Function stringSave(ByVal text As String) As String
+        If text = "" Then Return text
+
+        If InStr(text, Chr(34)) > 0 Then
+            'Zeichen im Text suchen und ersetzen, Zeichen filtern
+            text = Replace(text, Chr(34), Chr(250))
+        Else
+            If InStr(text, Chr(250)) > 0 Then
+                'Zeichen im Text suchen und ersetzen, Zeichen filtern
+                text = Replace(text, Chr(250), Chr(34))
+            End If
+        End If
+
+        Return text
+    End Function
+
+    Public Sub Fehler(ByVal Meldung As String, ByVal Ort As String)
+
+        Dim f1 As New FormFehler
+
+        f1.TextBox1.Text = "In " + My.Application.Info.ProductName + " Version " & _
+            My.Application.Info.Version.ToString + " trat ein Fehler auf:" + _
+            vbCrLf + vbCrLf + "Routine: " + Ort + vbCrLf + vbCrLf + _
+            "Fehlermeldung:" + vbCrLf + Meldung
+
+        f1.ShowDialog()
+
+    End Sub
+
+    Public Function GetRow(ByVal row As DataRow, ByVal item As String) As String
+        'Lesefehler im Datarow abfangen
+
+        Try
+            If IsDBNull(row.Item(item)) Then
+                'keine Daten
+                Return ""
+            Else
+                'Lesen OK
+                Return row.Item(item)
+            End If
+
+        Catch ex As Exception
+            Return "Lesefehler"
+        End Try
+
+    End Function
+
+    Public Function Freischalten(ByVal Programmname As String, ByVal Programmversion As String) As Boolean
+
+        Dim FreischaltForm As New FrmFreischalten
+        FreischaltForm.Label1.Text = My.Application.Info.ProductName + "  Version " + _
+            My.Application.Info.Version.Major.ToString
+
+        'Programm freischalten FrmFreischaltung
+        FreischaltForm.ShowDialog()
+
+    End Function
+
+    Public Sub ShowPreisübersicht(ByVal Programmname As String, ByVal Preis As Single)
+
+        sf.preis = Preis
+        sf.ProgrammName = Programmname
+        Dim Preisuebersicht As New FrmOrder1
+
+        'Preisübersicht anzeigen
+        Preisuebersicht.ShowDialog()
+
+    End Sub
+
+    Public Sub ShowBestellformular(ByVal Programmname As String, ByVal Preis As Single)
+
+        sf.preis = Preis
+        sf.ProgrammName = Programmname
+        Dim Bestellformular As New FrmOrder2
+
+        'Bestellformular anzeigen
+        Bestellformular.ShowDialog()
+
+    End Sub
+
+    Public Sub ShowStartfenster()
+        Dim Startfenster As New FormStart
+        Startfenster.ShowDialog()
+    End Sub
+
+    Public Sub pause(ByVal Sekunden)
+        Dim warten As New DateTime
+        warten = Nothing
+        warten = Now.AddSeconds(Sekunden)
+        Do Until warten <= Now()
+            My.Application.DoEvents() 'solange darf das Programm etwas anders machen
+        Loop
+    End Sub
+
+#End Region
+
+End Class
