@@ -986,6 +986,17 @@ Public Class ClassFoto
     End Sub
 
     ''' <summary>
+    ''' The folder a tree node stands for, mapped as MoveAlbum maps it.
+    ''' </summary>
+    Function NodePfad(ByVal node As TreeNode) As String
+        If node.Name = "Eigene Bilder" Then
+            If My.Settings.VerzeichnisEinlesenStandard = True Then Return My.Computer.FileSystem.SpecialDirectories.MyPictures
+            Return My.Settings.VerzeichnisEinlesen
+        End If
+        Return Datenverzeichnis & "\" & node.FullPath
+    End Function
+
+    ''' <summary>
     ''' Moves the selected pictures into the folder for node, or copies them when kopieren is True.
     ''' The moved entries are cloned into db2, which is loaded with the target folder, saved there
     ''' and then emptied.

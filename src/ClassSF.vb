@@ -588,12 +588,14 @@ Public Class ClassSF
         If Not RKey Is Nothing Then
             'Regkey anlagen und Wert speichern
             Try
-                RKey.DeleteValue(RegKey, RegValue)
+                RKey.DeleteValue(RegKey)
             Catch
                 Return False
             End Try
 
         End If
+
+        Return True
 
     End Function
 
@@ -655,7 +657,7 @@ Public Class ClassSF
 
         If Hoehe > rec.Height Then
             'nein
-            k24bit = New Bitmap(CInt(rec.Width), CInt(rec.Width / verhaeltnis), Imaging.PixelFormat.Format24bppRgb)
+            k24bit = New Bitmap(CInt(rec.Height * verhaeltnis), CInt(rec.Height), Imaging.PixelFormat.Format24bppRgb)
             With Graphics.FromImage(k24bit)
                 .DrawImage(image, 0, 0, k24bit.Width, k24bit.Height)
             End With
@@ -664,7 +666,7 @@ Public Class ClassSF
 
         'Passt die Höhe?
         'nein
-        k24bit = New Bitmap(CInt(rec.Height * verhaeltnis), CInt(rec.Height), Imaging.PixelFormat.Format24bppRgb)
+        k24bit = New Bitmap(CInt(rec.Width), CInt(rec.Width / verhaeltnis), Imaging.PixelFormat.Format24bppRgb)
         With Graphics.FromImage(k24bit)
             .DrawImage(image, 0, 0, k24bit.Width, k24bit.Height)
         End With
@@ -682,7 +684,7 @@ Public Class ClassSF
     End Function
 
     Public Function pixelInMillimeter(ByVal pixel As Single, ByVal dpi As Single) As Double
-        Return pixel * dpi / 25.4
+        Return pixel / dpi * 25.4
     End Function
 
     Public Function stringSave(ByVal text As String) As String
@@ -739,7 +741,7 @@ Public Class ClassSF
             My.Application.Info.Version.Major.ToString
 
         'Programm freischalten FrmFreischaltung
-        FreischaltForm.ShowDialog()
+        Return FreischaltForm.ShowDialog() = DialogResult.OK
 
     End Function
 

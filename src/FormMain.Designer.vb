@@ -1,5 +1,18 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FormMain
     Inherits System.Windows.Forms.Form
+
+    'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Wird vom Windows Form-Designer benötigt.
+    Private components As System.ComponentModel.IContainer
 
     'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
@@ -1006,4 +1019,125 @@ Partial Class FormMain
 
     End Sub
 
+    Friend WithEvents ToolStripContainer1 As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TreeViewAlbum As System.Windows.Forms.TreeView
+    Friend WithEvents ContextMenuStripAlbum As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContexNeuesAlbumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextNeuesUnterverzeichnisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextLöschenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents PictureBoxAlbum As System.Windows.Forms.PictureBox
+    Friend WithEvents LinkLabelNeuAlbum As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelNeuUnterverzeichnis As System.Windows.Forms.LinkLabel
+    Friend WithEvents TreeViewUngeordnet As System.Windows.Forms.TreeView
+    Friend WithEvents PictureBoxUngeordnet As System.Windows.Forms.PictureBox
+    Friend WithEvents PanelBilddaten As System.Windows.Forms.Panel
+    Friend WithEvents LabelBildDateiname As System.Windows.Forms.Label
+    Friend WithEvents LabelBildKey As System.Windows.Forms.Label
+    Friend WithEvents LabelBildTitel As System.Windows.Forms.Label
+    Friend WithEvents PanelWerbung As System.Windows.Forms.Panel
+    Friend WithEvents LabelWerbungTitel As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxWerbung As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelWerbungText As System.Windows.Forms.Label
+    Friend WithEvents PanelSteuerung As System.Windows.Forms.Panel
+    Friend WithEvents ButtonBildAlbum As System.Windows.Forms.Button
+    Friend WithEvents ButtonBildLöschen As System.Windows.Forms.Button
+    Friend WithEvents ButtonBildAblage As System.Windows.Forms.Button
+    Friend WithEvents ButtonBildBehalten As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxAnzeigeHilfe As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LabelHilfe5 As System.Windows.Forms.Label
+    Friend WithEvents LabelHilfe4 As System.Windows.Forms.Label
+    Friend WithEvents LabelHilfe3 As System.Windows.Forms.Label
+    Friend WithEvents LabelHilfe2 As System.Windows.Forms.Label
+    Friend WithEvents LabelHilfe1 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButtonÖffnen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonSpeichern As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonZurück As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonWeiter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonDrucken As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonAnzeigen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonBearbeiten As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonDrehenLinks As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonDrehenRechts As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonwSchiebenOben As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonSchiebenUnten As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonSuchen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonDiashow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents BearbeitenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildAnzeigenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildBearbeitenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildLinksDrehenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildRechtsDrehenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PositionVerschiebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildAnDenAnfangVerschiebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildAnDasEndeVerschiebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildUmEinPositionNachObenVerschiebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildUmEinePostionNachUntenVerschiebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnsichtToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AnsichtAktualisierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlleBilderMarkierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlbumverzeichnisAnzeigenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortiereAlleBilderNachDatumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HilfeToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HilfeAnzeigenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VideoAnsehenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SFHomepgeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdatesSuchenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FehlerVerbesserungMeldenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BestellinformationPreiseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OfflineBestellenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VollversionBestellenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FreischaltenLizenzcodesEingebenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InfoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents toolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NeuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpeichernunterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SeitenansichtToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BearbeitenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RückgängigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WiederholenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AusschneidenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EinfügenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AlleauswählenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExtrasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnpassenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HilfeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InhaltToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndexToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SuchenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimerWerbung As System.Windows.Forms.Timer
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents BackgroundWorkerSpeichern As System.ComponentModel.BackgroundWorker
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
 End Class

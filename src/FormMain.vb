@@ -15,7 +15,7 @@ Partial Public Class FormMain
     Friend WithEvents PanelHilfstexte As System.Windows.Forms.Panel
     Friend WithEvents BackgroundWorkerLaden As System.ComponentModel.BackgroundWorker
 
-    Private Sub TextBoxBildDateiname_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBoxBildDateiname_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildDateiname.LostFocus
         Dim versuchcounter As Integer
         Dim db As System.IO.FileInfo
 
@@ -58,17 +58,17 @@ Partial Public Class FormMain
             TextBoxBildDateiname.Text = Strings.Left(db.Name, Len(db.Name) - Len(db.Extension))
         End If
     End Sub
-    Private Sub TextBoxBildDateiname_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBoxBildDateiname_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildDateiname.TextChanged
 
     End Sub
 
-    Private Sub AusgeblendeteBilderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AusgeblendeteBilderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusgeblendeteBilderToolStripMenuItem.Click
         My.Settings.AnsichtBilderAusgeblendet = Not My.Settings.AnsichtBilderAusgeblendet
         AusgeblendeteBilderToolStripMenuItem.Checked = My.Settings.AnsichtBilderAusgeblendet
         PictureBoxAnzeige.Refresh()
     End Sub
 
-    Private Sub TextBoxBildTitel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBoxBildTitel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildTitel.TextChanged
         Dim bild As Classbild
 
         If foto.Selekitert Then
@@ -86,7 +86,7 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub TextBoxBildKeys_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBoxBildKeys_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildKeys.TextChanged
         Dim bild As Classbild
 
         If foto.Selekitert Then
@@ -100,13 +100,13 @@ Partial Public Class FormMain
             End If
         End If
     End Sub
-    Private Sub FormMain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormMain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' The layout depends on the panel size, so it is recomputed after every resize.
         foto.PaintInit()
     End Sub
 
 
-    Private Sub TooltipsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TooltipsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TooltipsToolStripMenuItem.Click
         ' The setting, the tooltip component, the menu check mark and the tool strip tooltips are
         ' kept in step.
         My.Settings.Tooltips = Not My.Settings.Tooltips
@@ -115,7 +115,7 @@ Partial Public Class FormMain
         ToolStrip1.ShowItemToolTips = My.Settings.Tooltips
     End Sub
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim bild As Classbild
         Dim fotografik As Bitmap
         Dim rechteck As Rectangle
@@ -176,25 +176,25 @@ Partial Public Class FormMain
     End Sub
 
 
-    Private Sub OfflineBestellenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OfflineBestellenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OfflineBestellenToolStripMenuItem.Click
         menü.Bestellen()
     End Sub
 
 
-    Private Sub FreischaltenLizenzcodesEingebenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FreischaltenLizenzcodesEingebenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FreischaltenLizenzcodesEingebenToolStripMenuItem.Click
         menü.Freischalten()
     End Sub
 
 
-    Private Sub BestellinformationPreiseToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BestellinformationPreiseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BestellinformationPreiseToolStripMenuItem.Click
         menü.Preisübersicht()
     End Sub
 
-    Private Sub VollversionBestellenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub VollversionBestellenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VollversionBestellenToolStripMenuItem.Click
         menü.Bestellschein()
     End Sub
 
-    Private Sub PanelAnzeige_DragDrop(sender As Object, e As DragEventArgs)
+    Private Sub PanelAnzeige_DragDrop(sender As Object, e As DragEventArgs) Handles PanelAnzeige.DragDrop, PictureBoxAnzeige.DragDrop
         Dim kopier As String
         kopier = CStr(e.Data.GetData(DataFormats.Text))
         Try
@@ -210,7 +210,7 @@ Partial Public Class FormMain
     End Sub
 
 
-    Private Sub PanelAnzeige_DragEnter(sender As Object, e As DragEventArgs)
+    Private Sub PanelAnzeige_DragEnter(sender As Object, e As DragEventArgs) Handles PanelAnzeige.DragEnter, PictureBoxAnzeige.DragEnter
         Dim kopier As String
         kopier = CStr(e.Data.GetData(DataFormats.Text))
         If kopier = "FotoMove" Then
@@ -218,50 +218,50 @@ Partial Public Class FormMain
         End If
     End Sub
 
-    Private Sub PanelAnzeige_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub PanelAnzeige_MouseWheel(sender As Object, e As MouseEventArgs) Handles PanelAnzeige.MouseWheel
 
     End Sub
 
 
-    Private Sub PanelAnzeige_Scroll(sender As Object, e As ScrollEventArgs)
+    Private Sub PanelAnzeige_Scroll(sender As Object, e As ScrollEventArgs) Handles PanelAnzeige.Scroll
         PanelAnzeige.Focus()
     End Sub
 
 
-    Private Sub ToolStripButtonSuchen_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonSuchen_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSuchen.Click
         menü.Suchen()
     End Sub
 
-    Private Sub ToolStripButtonDiashow_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonDiashow_Click(sender As Object, e As EventArgs) Handles ToolStripButtonDiashow.Click
         menü.diashow()
     End Sub
 
-    Private Sub ToolStripButtonSpeichern_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonSpeichern_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSpeichern.Click
         menü.speichern()
     End Sub
 
 
-    Private Sub CheckBoxAnzeigeHilfe_CheckedChanged_1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckBoxAnzeigeHilfe_CheckedChanged_1(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxAnzeigeHilfe.CheckedChanged
         ' Turns the help texts off whatever the check state is.
         My.Settings.Hilfstexte = False
         PanelHilfstexte.Visible = False
     End Sub
 
-    Private Sub BackgroundWorkerSpeichern_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorkerSpeichern_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerSpeichern.DoWork
         ' Saves only when a target path was set.
         If db.PfadSpeichernXML <> "" Then
             db.speichern()
         End If
     End Sub
 
-    Private Sub BackgroundWorkerSpeichern_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorkerSpeichern_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerSpeichern.RunWorkerCompleted
         ' Clearing the path keeps a later run from saving again until a new path is set.
         db.PfadSpeichernXML = ""
     End Sub
-    Private Sub AlbumverzeichnisAnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AlbumverzeichnisAnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlbumverzeichnisAnzeigenToolStripMenuItem.Click
         Process.Start(foto.Datenverzeichnis)
     End Sub
-    Private Sub BackgroundWorkerLaden_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorkerLaden_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerLaden.DoWork
         Dim backgroundWorker As System.ComponentModel.BackgroundWorker
         Dim ds As DataSet
         Dim z As Integer
@@ -343,7 +343,7 @@ Partial Public Class FormMain
         End Try
     End Sub
 
-    Private Sub BackgroundWorkerLaden_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub BackgroundWorkerLaden_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorkerLaden.ProgressChanged
         Dim bild As Classbild
         Dim bildteilen As Rectangle
 
@@ -368,65 +368,341 @@ Partial Public Class FormMain
         End Try
     End Sub
 
-    Private Sub BackgroundWorkerLaden_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorkerLaden_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerLaden.RunWorkerCompleted
         Dim cancel As Object = e.Cancelled
 
         PictureBoxAnzeige.Refresh()
     End Sub
 
-    Private Sub ToolStripButtonwSchiebenOben_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonwSchiebenOben_Click(sender As Object, e As EventArgs) Handles ToolStripButtonwSchiebenOben.Click
         menü.schiebenoben()
     End Sub
 
 
-    Private Sub ToolStripButtonSchiebenUnten_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToolStripButtonSchiebenUnten_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonSchiebenUnten.Click
         menü.schiebenunten()
     End Sub
 
 
-    Private Sub BildUmEinPositionNachObenVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BildUmEinPositionNachObenVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BildUmEinPositionNachObenVerschiebenToolStripMenuItem.Click
         menü.schiebenoben()
     End Sub
 
-    Private Sub BildUmEinePostionNachUntenVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BildUmEinePostionNachUntenVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BildUmEinePostionNachUntenVerschiebenToolStripMenuItem.Click
         menü.schiebenunten()
     End Sub
 
-    Private Sub BildAnDenAnfangVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BildAnDenAnfangVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BildAnDenAnfangVerschiebenToolStripMenuItem.Click
         menü.schiebeAnfang()
     End Sub
 
-    Private Sub BildAnDasEndeVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BildAnDasEndeVerschiebenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BildAnDasEndeVerschiebenToolStripMenuItem.Click
         menü.schiebeEnde()
     End Sub
 
-    Private Sub AlleBilderMarkierenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AlleBilderMarkierenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AlleBilderMarkierenToolStripMenuItem.Click
         foto.SelektiereAlleBilder()
     End Sub
-    Private Sub BildSpeichernToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BildSpeichernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         menü.speichern()
     End Sub
 
-    Private Sub VideoAnsehenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub VideoAnsehenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VideoAnsehenToolStripMenuItem.Click
         menü.videoAnsehen()
     End Sub
 
-    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs)
+    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs) Handles SplitContainer1.SplitterMoved
         foto.PaintInit()
     End Sub
 
-    Private Sub SortiereAlleBilderNachDatumToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SortiereAlleBilderNachDatumToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SortiereAlleBilderNachDatumToolStripMenuItem.Click
         db.SortierenDatum()
         ' After sorting, positions must be recalculated or the pictures would be drawn in their
         ' old order.
         foto.PaintInit()
     End Sub
 
-    Private Sub AnsichtAktualisierenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AnsichtAktualisierenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnsichtAktualisierenToolStripMenuItem.Click
         menü.ansichtAktualisieren()
     End Sub
 
-    Private Sub OptionenToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub OptionenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles OptionenToolStripMenuItem1.Click
         menü.Optionen()
+    End Sub
+
+    Private Sub FormMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        ModuleInit.main()
+        ClientSize = My.Settings.FormMainSize
+        SplitContainer1.SplitterDistance = My.Settings.SplitterBilder
+        SplitContainer2.SplitterDistance = My.Settings.SplitterAlbum
+        ToolTip1.Active = My.Settings.Tooltips
+        TooltipsToolStripMenuItem.Checked = My.Settings.Tooltips
+        ToolStrip1.ShowItemToolTips = My.Settings.Tooltips
+        AusgeblendeteBilderToolStripMenuItem.Checked = My.Settings.AnsichtBilderAusgeblendet
+        PanelHilfstexte.Visible = My.Settings.Hilfstexte
+        ' Mono drops the Name of nodes read from resources; MoveAlbum compares it.
+        For Each node As TreeNode In TreeViewUngeordnet.Nodes
+            node.Name = node.Text
+        Next
+        foto.Init()
+        foto.Selekitert = False
+
+        ' Lizenz throws on stored values of the wrong length, which counts as a refusal.
+        Try
+            sf.vollversion = sf.Lizenz(My.Settings.Rechnungsnummer, My.Settings.Key, My.Settings.Code)
+        Catch ex As Exception
+            sf.vollversion = False
+        End Try
+        If sf.vollversion Then
+            foto.Vollversion = True
+        Else
+            sf.WartezeitStartfenster = My.Settings.WartezeitStartfenster
+            sf.ShowStartfenster()
+            WerbungAnzeigen()
+            TimerWerbung.Start()
+        End If
+
+        If My.Settings.Album Then
+            TreeViewAlbum.SelectedNode = SucheNode(TreeViewAlbum.Nodes, My.Settings.LetzterPfadAlbum)
+        Else
+            TreeViewUngeordnet.SelectedNode = SucheNode(TreeViewUngeordnet.Nodes, My.Settings.LetzterPfadUnsortiert)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Finds a node by its FullPath, one level per "\" separated part; Nothing if a part is missing.
+    ''' </summary>
+    Private Function SucheNode(ByVal nodes As TreeNodeCollection, ByVal pfad As String) As TreeNode
+        Dim gefunden As TreeNode = Nothing
+        For Each teil As String In Split(pfad, "\")
+            gefunden = Nothing
+            For Each node As TreeNode In nodes
+                If node.Text = teil Then gefunden = node
+            Next
+            If IsNothing(gefunden) Then Return Nothing
+            nodes = gefunden.Nodes
+        Next
+        Return gefunden
+    End Function
+
+    Private Sub WerbungAnzeigen()
+        Dim werbung As ClassWerbung = sf.ListWerbung(foto.IndexWerbung)
+        LabelWerbungTitel.Text = werbung.Titel
+        LabelWerbungText.Text = werbung.Text
+        PictureBoxWerbung.Image = werbung.Bild
+    End Sub
+
+    Private Sub TimerWerbung_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerWerbung.Tick
+        foto.IndexWerbung = (foto.IndexWerbung + 1) Mod sf.ListWerbung.Count
+        WerbungAnzeigen()
+    End Sub
+
+    Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Titles and keys typed in the current folder are written before the program ends.
+        db.SpeichernStarten()
+        Do While BackgroundWorkerSpeichern.IsBusy
+            My.Application.DoEvents()
+        Loop
+        If WindowState <> FormWindowState.Maximized Then My.Settings.FormMainSize = ClientSize
+        My.Settings.SplitterBilder = SplitContainer1.SplitterDistance
+        My.Settings.SplitterAlbum = SplitContainer2.SplitterDistance
+    End Sub
+
+    Private Sub TreeViewUngeordnet_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeViewUngeordnet.AfterSelect
+        My.Settings.Album = False
+        My.Settings.LetzterPfadUnsortiert = e.Node.FullPath
+        foto.PaintInit(foto.NodePfad(e.Node))
+    End Sub
+
+    Private Sub TreeViewAlbum_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeViewAlbum.AfterSelect
+        My.Settings.Album = True
+        My.Settings.LetzterPfadAlbum = e.Node.FullPath
+        foto.PaintInit(foto.NodePfad(e.Node))
+    End Sub
+
+    Private Sub PictureBoxAnzeige_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PictureBoxAnzeige.Paint
+        foto.paint(e.Graphics)
+    End Sub
+
+    Private Sub PictureBoxAnzeige_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBoxAnzeige.MouseDown
+        foto.Mausdown = True
+        foto.Klick(e.X, e.Y)
+    End Sub
+
+    Private Sub PictureBoxAnzeige_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBoxAnzeige.MouseUp
+        foto.Mausdown = False
+    End Sub
+
+    Private Sub PictureBoxAnzeige_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBoxAnzeige.MouseMove
+        ' Dragging a selected picture moves it within the view or onto an album.
+        If e.Button = MouseButtons.Left And foto.Mausdown And foto.Selekitert Then
+            foto.Mausdown = False
+            PictureBoxAnzeige.DoDragDrop("FotoMove", DragDropEffects.Move Or DragDropEffects.Copy)
+        End If
+    End Sub
+
+    Private Sub PictureBoxAnzeige_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBoxAnzeige.DoubleClick
+        menü.BildAnzeigen()
+    End Sub
+
+    Private Sub FormMain_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+        foto.Strg = e.Control
+        foto.Shift = e.Shift
+    End Sub
+
+    Private Sub FormMain_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
+        If e.KeyCode = Keys.ControlKey Then foto.Strg = False
+        If e.KeyCode = Keys.ShiftKey Then foto.Shift = False
+    End Sub
+
+    Private Sub ToolStripButtonÖffnen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonÖffnen.Click
+        menü.Öffnen()
+    End Sub
+
+    Private Sub ToolStripButtonZurück_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonZurück.Click
+        menü.zurück()
+    End Sub
+
+    Private Sub ToolStripButtonWeiter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonWeiter.Click
+        menü.Weiter()
+    End Sub
+
+    Private Sub ToolStripButtonDrucken_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonDrucken.Click, BildDruckenToolStripMenuItem.Click
+        menü.BildDrucken()
+    End Sub
+
+    Private Sub ToolStripButtonAnzeigen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonAnzeigen.Click, BildAnzeigenToolStripMenuItem.Click
+        menü.BildAnzeigen()
+    End Sub
+
+    Private Sub ToolStripButtonBearbeiten_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonBearbeiten.Click, BildBearbeitenToolStripMenuItem.Click
+        menü.BildBearbeiten()
+    End Sub
+
+    Private Sub ToolStripButtonDrehenLinks_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonDrehenLinks.Click, BildLinksDrehenToolStripMenuItem.Click
+        menü.BildDrehenLinks()
+    End Sub
+
+    Private Sub ToolStripButtonDrehenRechts_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonDrehenRechts.Click, BildRechtsDrehenToolStripMenuItem.Click
+        menü.BildDrehenRechts()
+    End Sub
+
+    Private Sub HilfeAnzeigenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HilfeAnzeigenToolStripMenuItem.Click
+        menü.HilfeAnzeigen()
+    End Sub
+
+    Private Sub SFHomepgeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SFHomepgeToolStripMenuItem.Click
+        menü.Homepage()
+    End Sub
+
+    Private Sub UpdatesSuchenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdatesSuchenToolStripMenuItem.Click
+        menü.UpdatesSuchen()
+    End Sub
+
+    Private Sub FehlerVerbesserungMeldenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FehlerVerbesserungMeldenToolStripMenuItem.Click
+        menü.FehlerMelden()
+    End Sub
+
+    Private Sub InfoToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InfoToolStripMenuItem1.Click
+        menü.Info()
+    End Sub
+
+    Private Sub ButtonBildAlbum_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonBildAlbum.Click
+        foto.MoveAlbum()
+        foto.PaintInit()
+    End Sub
+
+    Private Sub ButtonBildAblage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonBildAblage.Click
+        foto.MoveAblage()
+        foto.PaintInit()
+    End Sub
+
+    Private Sub ButtonBildLöschen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonBildLöschen.Click
+        foto.LöscheSelektierteBilder()
+        foto.PaintInit()
+    End Sub
+
+    Private Sub ButtonBildBehalten_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonBildBehalten.Click
+        foto.Ausblenden()
+        foto.PaintInit()
+    End Sub
+
+    Private Sub TreeViewAlbum_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles TreeViewAlbum.DragEnter, TreeViewAlbum.DragOver, TreeViewUngeordnet.DragEnter, TreeViewUngeordnet.DragOver
+        If CStr(e.Data.GetData(DataFormats.Text)) = "FotoMove" Then
+            If foto.Strg Then
+                e.Effect = DragDropEffects.Copy
+            Else
+                e.Effect = DragDropEffects.Move
+            End If
+        End If
+    End Sub
+
+    Private Sub TreeViewAlbum_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles TreeViewAlbum.DragDrop, TreeViewUngeordnet.DragDrop
+        Dim baum As TreeView = CType(sender, TreeView)
+        Dim node As TreeNode = baum.GetNodeAt(baum.PointToClient(New Point(e.X, e.Y)))
+        If CStr(e.Data.GetData(DataFormats.Text)) = "FotoMove" And Not IsNothing(node) Then
+            ' With Ctrl held the pictures are copied instead of moved.
+            foto.MoveAlbum(node, foto.Strg)
+            foto.PaintInit()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Asks for a name and creates that folder below basis; an empty name or Abbruch creates
+    ''' nothing.
+    ''' </summary>
+    Private Sub NeuesAlbum(ByVal basis As String)
+        Dim name As String = sf.MSG("Neues Album", "Wie soll das neue Album heißen?", ClassSF.MyMessageBox.InputAbbruch)
+        If name <> "" Then
+            My.Computer.FileSystem.CreateDirectory(basis & "\" & name)
+            TreeViewAlbum.Nodes.Clear()
+            foto.CreateNotesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+        End If
+    End Sub
+
+    Private Sub LinkLabelNeuAlbum_LinkClicked(ByVal sender As Object, ByVal e As EventArgs) Handles LinkLabelNeuAlbum.LinkClicked, ContexNeuesAlbumToolStripMenuItem.Click
+        NeuesAlbum(foto.Datenverzeichnis)
+    End Sub
+
+    Private Sub LinkLabelNeuUnterverzeichnis_LinkClicked(ByVal sender As Object, ByVal e As EventArgs) Handles LinkLabelNeuUnterverzeichnis.LinkClicked, ContextNeuesUnterverzeichnisToolStripMenuItem.Click
+        If Not IsNothing(TreeViewAlbum.SelectedNode) Then NeuesAlbum(foto.Datenverzeichnis & "\" & TreeViewAlbum.SelectedNode.FullPath)
+    End Sub
+
+    Private Sub ContextLöschenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ContextLöschenToolStripMenuItem.Click
+        If Not IsNothing(TreeViewAlbum.SelectedNode) Then
+            If MessageBox.Show("Soll das Album """ & TreeViewAlbum.SelectedNode.Text & """ mit allen Bildern gelöscht werden?", "Löschen", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                My.Computer.FileSystem.DeleteDirectory(foto.Datenverzeichnis & "\" & TreeViewAlbum.SelectedNode.FullPath, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                TreeViewAlbum.Nodes.Clear()
+                foto.CreateNotesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Renames the album's folder. The catalogues hold full file names, so the old path in them is
+    ''' replaced by the new one; pending changes are saved first.
+    ''' </summary>
+    Private Sub TreeViewAlbum_AfterLabelEdit(ByVal sender As Object, ByVal e As NodeLabelEditEventArgs) Handles TreeViewAlbum.AfterLabelEdit
+        If e.Label = "" Then
+            e.CancelEdit = True
+            Exit Sub
+        End If
+        Dim alt As String = foto.Datenverzeichnis & "\" & e.Node.FullPath
+        Dim neu As String = Strings.Left(alt, InStrRev(alt, "\")) & e.Label
+        db.SpeichernStarten()
+        Do While BackgroundWorkerSpeichern.IsBusy
+            My.Application.DoEvents()
+        Loop
+        Try
+            My.Computer.FileSystem.RenameDirectory(alt, e.Label)
+        Catch ex As Exception
+            e.CancelEdit = True
+            sf.Fehler(ex.Message, "Album umbenennen")
+            Exit Sub
+        End Try
+        For Each datei As String In My.Computer.FileSystem.GetFiles(neu, FileIO.SearchOption.SearchAllSubDirectories, "SYDENOR-Thumb*.xml")
+            File.WriteAllText(datei, Replace(File.ReadAllText(datei), Path.GetFullPath(alt), Path.GetFullPath(neu)))
+        Next
+        If db.Pfad = alt Then foto.PaintInit(neu)
     End Sub
 End Class

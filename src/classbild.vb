@@ -11,7 +11,20 @@ Public Class Classbild
     Public Property Titel() As String
     Public Property Key() As String
 
+    Private m_Dateiname As String
+
+    ''' <summary>
+    ''' Kept with the platform's separator: file names found on disk come with it, names joined by
+    ''' the code with "\", so both compare equal and GDI+ can open them.
+    ''' </summary>
     Public Property Dateiname() As String
+        Get
+            Return m_Dateiname
+        End Get
+        Set(ByVal value As String)
+            m_Dateiname = Replace(value, "\", IO.Path.DirectorySeparatorChar)
+        End Set
+    End Property
 
     Public Property Bild() As Image
     Public Property BildJpgByte() As Byte()
@@ -67,9 +80,9 @@ Public Class Classbild
     End Function
 
     Public Function GetName() As String
-        ' Text after the last backslash, e.g. "C:\a\b.jpg" gives "b.jpg"; without a backslash the
+        ' Text after the last separator, e.g. "C:\a\b.jpg" gives "b.jpg"; without a separator the
         ' whole name.
-        Dim Pos As Integer = InStrRev(Me.Dateiname, "\")
+        Dim Pos As Integer = InStrRev(Me.Dateiname, IO.Path.DirectorySeparatorChar)
         Return Microsoft.VisualBasic.Right(Me.Dateiname, Len(Me.Dateiname) - Pos)
     End Function
 
@@ -80,11 +93,12 @@ Public Class Classbild
             If InStr(Me.Dateiname, "#SYDENOR-Fotosort#") > 0 Then
                 If InStr(Me.Dateiname, "Sammelordner") = 0 And InStr(Me.Dateiname, "Eingelesene Bilder") = 0 Then
                     Dim vorPos As Integer = InStr(Me.Dateiname, "#SYDENOR-Fotosort#")
-                    Me.Key = Right(Me.Dateiname, Len(Me.Dateiname) - vorPos - 13) 'Key extrahieren
-                    ' Drops the file name and its backslash, then folder levels become
+                    ' Skips the 18 characters of the marker and the separator after it.
+                    Me.Key = Right(Me.Dateiname, Len(Me.Dateiname) - vorPos - 18) 'Key extrahieren
+                    ' Drops the file name and its separator, then folder levels become
                     ' space-separated keywords, e.g. "Urlaub\Rom" gives "Urlaub Rom".
                     Me.Key = Left(Me.Key, Len(Me.Key) - Len(Me.GetName()) - 1)
-                    Me.Key = Replace(Me.Key, "\", " ")
+                    Me.Key = Replace(Me.Key, IO.Path.DirectorySeparatorChar, " ")
                 End If
             End If
         End If
