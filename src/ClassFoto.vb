@@ -578,6 +578,8 @@ Public Class ClassFoto
 
                     Verzeichnis = pfad
                     db.SetPath(pfad)
+                    ' The selection of the folder left is gone with its list.
+                    Selekitert = False
                     ladtoDo = True
                 Else
                     ' With an unchanged path nothing is reloaded; only the selection is cleared
@@ -1032,7 +1034,8 @@ Public Class ClassFoto
                     Else
                         neuname = Datenverzeichnis & "\" & node.FullPath & "\" & MyFileinfo.Name
                     End If
-                    If bildinfo.Dateiname <> neuname Then
+                    ' neuname is joined with "\", Dateiname holds the platform's separator.
+                    If bildinfo.Dateiname <> Replace(neuname, "\", IO.Path.DirectorySeparatorChar) Then
 
 
                         ' Finds a free name by adding -001, -002 and so on. Dos keeps the base

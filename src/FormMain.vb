@@ -508,16 +508,19 @@ Partial Public Class FormMain
         My.Settings.SplitterAlbum = SplitContainer2.SplitterDistance
     End Sub
 
-    Private Sub TreeViewUngeordnet_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeViewUngeordnet.AfterSelect
-        My.Settings.Album = False
-        My.Settings.LetzterPfadUnsortiert = e.Node.FullPath
+    Private Sub TreeView_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeViewUngeordnet.AfterSelect, TreeViewAlbum.AfterSelect
+        My.Settings.Album = sender Is TreeViewAlbum
+        If My.Settings.Album Then
+            My.Settings.LetzterPfadAlbum = e.Node.FullPath
+        Else
+            My.Settings.LetzterPfadUnsortiert = e.Node.FullPath
+        End If
         foto.PaintInit(foto.NodePfad(e.Node))
     End Sub
 
-    Private Sub TreeViewAlbum_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeViewAlbum.AfterSelect
-        My.Settings.Album = True
-        My.Settings.LetzterPfadAlbum = e.Node.FullPath
-        foto.PaintInit(foto.NodePfad(e.Node))
+    Private Sub TreeView_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles TreeViewUngeordnet.NodeMouseClick, TreeViewAlbum.NodeMouseClick
+        ' A click on the node that is still selected raises no AfterSelect; it shows its folder again.
+        If e.Button = MouseButtons.Left And e.Node Is CType(sender, TreeView).SelectedNode Then TreeView_AfterSelect(sender, New TreeViewEventArgs(e.Node))
     End Sub
 
     Private Sub PictureBoxAnzeige_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PictureBoxAnzeige.Paint
@@ -648,24 +651,25 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Asks for a name and creates that folder below basis; an empty name or Abbruch creates
-    ''' nothing.
+    ''' Asks for a name, creates that album below the node path oben ("" or ending in "\") and
+    ''' shows it; an empty name or Abbruch creates nothing.
     ''' </summary>
-    Private Sub NeuesAlbum(ByVal basis As String)
+    Private Sub NeuesAlbum(ByVal oben As String)
         Dim name As String = sf.MSG("Neues Album", "Wie soll das neue Album heißen?", ClassSF.MyMessageBox.InputAbbruch)
         If name <> "" Then
-            My.Computer.FileSystem.CreateDirectory(basis & "\" & name)
+            My.Computer.FileSystem.CreateDirectory(foto.Datenverzeichnis & "\" & oben & name)
             TreeViewAlbum.Nodes.Clear()
             foto.CreateNotesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+            TreeViewAlbum.SelectedNode = SucheNode(TreeViewAlbum.Nodes, oben & name)
         End If
     End Sub
 
     Private Sub LinkLabelNeuAlbum_LinkClicked(ByVal sender As Object, ByVal e As EventArgs) Handles LinkLabelNeuAlbum.LinkClicked, ContexNeuesAlbumToolStripMenuItem.Click
-        NeuesAlbum(foto.Datenverzeichnis)
+        NeuesAlbum("")
     End Sub
 
     Private Sub LinkLabelNeuUnterverzeichnis_LinkClicked(ByVal sender As Object, ByVal e As EventArgs) Handles LinkLabelNeuUnterverzeichnis.LinkClicked, ContextNeuesUnterverzeichnisToolStripMenuItem.Click
-        If Not IsNothing(TreeViewAlbum.SelectedNode) Then NeuesAlbum(foto.Datenverzeichnis & "\" & TreeViewAlbum.SelectedNode.FullPath)
+        If Not IsNothing(TreeViewAlbum.SelectedNode) Then NeuesAlbum(TreeViewAlbum.SelectedNode.FullPath & "\")
     End Sub
 
     Private Sub ContextLöschenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ContextLöschenToolStripMenuItem.Click
