@@ -30,7 +30,7 @@ Partial Public Class FormMain
                         db = New System.IO.FileInfo(foto.SelectBild.Dateiname)
                         ' Renames only when the typed name differs from the current one and no
                         ' file of that name with the same extension already exists.
-                        If db.Name <> TextBoxBildDateiname.Text & db.Extension And Not File.Exists(TextBoxBildDateiname.Text & db.Extension) Then
+                        If db.Name <> TextBoxBildDateiname.Text & db.Extension And Not File.Exists(db.DirectoryName & "\" & TextBoxBildDateiname.Text & db.Extension) Then
                             My.Computer.FileSystem.RenameFile(foto.SelectBild.Dateiname, TextBoxBildDateiname.Text & db.Extension)
                             ' RenameFile takes only the new name, so the stored full path is
                             ' rebuilt from the old directory.
@@ -528,6 +528,9 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub PictureBoxAnzeige_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBoxAnzeige.MouseDown
+        ' The detail boxes lose the focus first, so a rename is done and the next picture's text
+        ' is not taken for typing.
+        PanelAnzeige.Focus()
         foto.Mausdown = True
         foto.Klick(e.X, e.Y)
     End Sub
