@@ -239,7 +239,7 @@ Public Class ClassDatenbank
             Try
                 If foto.SpeichernBilderToDo Then
                     foto.SpeichernBilderToDo = False
-                    Dim dt As DataTable = db.DsSpeichernXML.Tables("Bitmap")
+                    Dim dt As DataTable = DsSpeichernXML.Tables("Bitmap")
                     For Each datei As Classbild In BilderlisteSpeichern
                         ' Hidden pictures and pictures without an image are left out of
                         ' SYDENOR-ThumbImg.xml.
@@ -252,7 +252,7 @@ Public Class ClassDatenbank
                         End If
                     Next
                     dt = Nothing
-                    db.DsSpeichernXML.Tables("Bitmap").WriteXml(db.PfadSpeichernXML & "\SYDENOR-ThumbImg.xml", XmlWriteMode.WriteSchema)
+                    DsSpeichernXML.Tables("Bitmap").WriteXml(PfadSpeichernXML & "\SYDENOR-ThumbImg.xml", XmlWriteMode.WriteSchema)
                 End If
                 foto.SpeichernBilderToDo = False
             Catch ex As Exception

@@ -710,6 +710,7 @@ Partial Public Class FormMain
         For Each datei As String In My.Computer.FileSystem.GetFiles(neu, FileIO.SearchOption.SearchAllSubDirectories, "SYDENOR-Thumb*.xml")
             File.WriteAllText(datei, Replace(File.ReadAllText(datei), Path.GetFullPath(alt), Path.GetFullPath(neu)))
         Next
-        If db.Pfad = alt Then foto.PaintInit(neu)
+        ' The folder on screen, the album or one below it, is shown under its new path.
+        If InStr(db.Pfad & "\", alt & "\") = 1 Then foto.PaintInit(neu & Mid(db.Pfad, Len(alt) + 1))
     End Sub
 End Class
