@@ -17,6 +17,7 @@ Friend Module Programm
     Private Unerwartet As String = ""
     Public Bilderordner As String
     Public StartWerbung As String
+    Public StartOrdner As String
 
     ReadOnly Property Haupt() As FormMain
         Get
@@ -76,6 +77,7 @@ Friend Module Programm
         Antworte(Sub(f) Assert.IsType(Of FormStart)(f))
         Haupt.Show()
         StartWerbung = Haupt.LabelWerbungTitel.Text
+        StartOrdner = db.Pfad
     End Sub
 
     ''' <summary>The next modal window that opens is handed to antwort.</summary>

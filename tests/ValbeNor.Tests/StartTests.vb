@@ -16,6 +16,8 @@ Public Class StartTests
                       Assert.True(Haupt.VollversionBestellenToolStripMenuItem.Available)
                       Assert.Equal(sf.ListWerbung(0).Titel, StartWerbung)
                       Assert.True(Haupt.TimerWerbung.Enabled)
+                      ' The last folder of the settings is shown: "Eigene Bilder", the picture folder.
+                      Assert.Equal(Bilderordner, StartOrdner)
                   End Sub)
     End Sub
 End Class
