@@ -33,8 +33,8 @@ Public Class FensterTests
                                    CType(f, FrmMsg).TextBoxEingabe.Text = "Rom"
                                    CType(f, FrmMsg).ButtonAbbruch.PerformClick()
                                End Sub)
-                      Assert.Equal("Rom", sf.MSG("Titel", "Name?", sf.MyMessageBox.Input))
-                      Assert.Equal("", sf.MSG("Titel", "Name?", sf.MyMessageBox.InputAbbruch))
+                      Assert.Equal("Rom", sf.MSG("Titel", "Name?", ClassSF.MyMessageBox.Input))
+                      Assert.Equal("", sf.MSG("Titel", "Name?", ClassSF.MyMessageBox.InputAbbruch))
                   End Sub)
     End Sub
 
