@@ -598,9 +598,9 @@ Public Class ClassFoto
 
                 Next
 
-                ' Example with MaxBilder 240: 100 visible pictures give 0 + 1 = 1 page, and 500
-                ' give 500 \ 239 + 1 = 3 pages.
-                SeiteLast = (cntb \ (MaxBilder - 1)) + 1
+                ' Example with MaxBilder 240: 100 visible pictures give 99 \ 240 + 1 = 1 page, 480
+                ' give 2 and 500 give 499 \ 240 + 1 = 3 pages.
+                SeiteLast = (cntb - 1) \ MaxBilder + 1
                 If SeiteLast > SeiteIndex Then
                     FormMain.ToolStripButtonWeiter.Enabled = True
                 Else
@@ -1238,7 +1238,8 @@ Public Class ClassFoto
                     For vonIndex = db.Bilderliste.Count - 1 To 0 Step -1
                         If db.Bilderliste.Item(vonIndex).Selektiert = True Then
                             nachIndex = vonIndex + Delta
-                            If nachIndex >= 0 And nachIndex <= db.Bilderliste.Count - 1 Then db.MovePosition(vonIndex, nachIndex)
+                            ' A selected neighbour is not passed, so a block at the edge keeps its order.
+                            If nachIndex >= 0 And nachIndex <= db.Bilderliste.Count - 1 AndAlso Not db.Bilderliste.Item(nachIndex).Selektiert Then db.MovePosition(vonIndex, nachIndex)
                         End If
                     Next
 
@@ -1247,7 +1248,7 @@ Public Class ClassFoto
                     For vonIndex = 0 To db.Bilderliste.Count - 1
                         If db.Bilderliste.Item(vonIndex).Selektiert = True Then
                             nachIndex = vonIndex + Delta
-                            If nachIndex >= 0 And nachIndex < db.Bilderliste.Count - 1 Then db.MovePosition(vonIndex, nachIndex)
+                            If nachIndex >= 0 And nachIndex < db.Bilderliste.Count - 1 AndAlso Not db.Bilderliste.Item(nachIndex).Selektiert Then db.MovePosition(vonIndex, nachIndex)
                         End If
                     Next
                 End If

@@ -65,7 +65,8 @@ Partial Public Class FormMain
     Private Sub AusgeblendeteBilderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusgeblendeteBilderToolStripMenuItem.Click
         My.Settings.AnsichtBilderAusgeblendet = Not My.Settings.AnsichtBilderAusgeblendet
         AusgeblendeteBilderToolStripMenuItem.Checked = My.Settings.AnsichtBilderAusgeblendet
-        PictureBoxAnzeige.Refresh()
+        ' Shown or hidden pictures change the pages, so the layout is computed again.
+        foto.PaintInit()
     End Sub
 
     Private Sub TextBoxBildTitel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildTitel.TextChanged
