@@ -1,4 +1,5 @@
 Public Class FormDiashow
+    ' The pictures are drawn into 32 bpp bitmaps: Mono shows a 24 bpp bitmap of this size blank.
     Private Pos As Integer
     Private Löschen As New ArrayList
     Private Bmp As Bitmap
@@ -180,12 +181,12 @@ Public Class FormDiashow
             'neu in richtiger groesse zeichnen
             If (tbmp.Width / tbmp.Height) > (Me.Width / Me.Height) Then
                 'heller als höher --> nach breite skalieren
-                Bmp = New System.Drawing.Bitmap(Me.Width, CInt(tbmp.Height * (Me.Width / tbmp.Width)), Imaging.PixelFormat.Format24bppRgb)
+                Bmp = New System.Drawing.Bitmap(Me.Width, CInt(tbmp.Height * (Me.Width / tbmp.Width)), Imaging.PixelFormat.Format32bppArgb)
                 Dim g As Graphics = Graphics.FromImage(Bmp)
                 g.DrawImage(tbmp, 0, 0, Bmp.Width, Bmp.Height)
             Else
                 'nach höhe anpassen
-                Bmp = New System.Drawing.Bitmap(CInt(tbmp.Width * (Me.Height / tbmp.Height)), Me.Height, Imaging.PixelFormat.Format24bppRgb)
+                Bmp = New System.Drawing.Bitmap(CInt(tbmp.Width * (Me.Height / tbmp.Height)), Me.Height, Imaging.PixelFormat.Format32bppArgb)
                 Dim g As Graphics = Graphics.FromImage(Bmp)
                 g.DrawImage(tbmp, 0, 0, Bmp.Width, Bmp.Height)
             End If

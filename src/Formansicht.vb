@@ -6,6 +6,7 @@ Imports System.IO
 ''' key for finding its position in db.Bilderliste.
 ''' </summary>
 Public Class FormAnsicht
+    ' The pictures are drawn into 32 bpp bitmaps: Mono shows a 24 bpp bitmap of this size blank.
     Public bild As Image
     Public bmp As Image
 
@@ -110,7 +111,7 @@ Public Class FormAnsicht
                 PictureBoxAnzeige.Width += PictureBoxAnzeige.Width \ 4
                 PictureBoxAnzeige.Height += PictureBoxAnzeige.Height \ 4
                 bmp.Dispose()
-                bmp = New Bitmap(PictureBoxAnzeige.Width, PictureBoxAnzeige.Height, PixelFormat.Format24bppRgb)
+                bmp = New Bitmap(PictureBoxAnzeige.Width, PictureBoxAnzeige.Height, PixelFormat.Format32bppArgb)
                 Dim grafik As Graphics = Graphics.FromImage(bmp)
                 ' Always redraws from the original bild, not the previous bmp, so repeated zooming
                 ' does not build up scaling loss.
@@ -124,7 +125,7 @@ Public Class FormAnsicht
                 PictureBoxAnzeige.Width -= PictureBoxAnzeige.Width \ 4
                 PictureBoxAnzeige.Height -= PictureBoxAnzeige.Height \ 4
                 bmp.Dispose()
-                bmp = New Bitmap(PictureBoxAnzeige.Width, PictureBoxAnzeige.Height, PixelFormat.Format24bppRgb)
+                bmp = New Bitmap(PictureBoxAnzeige.Width, PictureBoxAnzeige.Height, PixelFormat.Format32bppArgb)
                 Dim grafik As Graphics = Graphics.FromImage(bmp)
                 grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
                 PictureBoxAnzeige.Width = bmp.Width
@@ -188,12 +189,12 @@ Public Class FormAnsicht
                 ' Fits the image to the panel along whichever side is relatively longer. For
                 ' example, a 4000x3000 photo in an 800x500 panel gives 667x500.
                 If (bild.Width / bild.Height) > (Panelanzeige.Width / Panelanzeige.Height) Then
-                    bmp = New Bitmap(Panelanzeige.Width, CInt(bild.Height * (Panelanzeige.Width / bild.Width)), PixelFormat.Format24bppRgb)
+                    bmp = New Bitmap(Panelanzeige.Width, CInt(bild.Height * (Panelanzeige.Width / bild.Width)), PixelFormat.Format32bppArgb)
                     Dim grafik As Graphics = Graphics.FromImage(bmp)
                     grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
 
                 Else
-                    bmp = New Bitmap(CInt(bild.Width * (Panelanzeige.Height / bild.Height)), Panelanzeige.Height, PixelFormat.Format24bppRgb)
+                    bmp = New Bitmap(CInt(bild.Width * (Panelanzeige.Height / bild.Height)), Panelanzeige.Height, PixelFormat.Format32bppArgb)
                     Dim grafik As Graphics = Graphics.FromImage(bmp)
                     grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
                 End If
