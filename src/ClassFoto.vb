@@ -988,13 +988,17 @@ Public Class ClassFoto
     End Sub
 
     ''' <summary>
-    ''' The folder a tree node stands for, mapped as MoveAlbum maps it.
+    ''' The folder a tree node stands for: the one MoveAlbum moves into and the tree shows.
     ''' </summary>
     Function NodePfad(ByVal node As TreeNode) As String
+        ' Compares the node key (Name), not Text. Nodes added by CreateNotesAlbum have only
+        ' Text set.
         If node.Name = "Eigene Bilder" Then
             If My.Settings.VerzeichnisEinlesenStandard = True Then Return My.Computer.FileSystem.SpecialDirectories.MyPictures
             Return My.Settings.VerzeichnisEinlesen
         End If
+        ' The album tree mirrors the folders under Datenverzeichnis, and TreeNode.FullPath
+        ' joins names with the default "\" separator.
         Return Datenverzeichnis & "\" & node.FullPath
     End Function
 
@@ -1006,19 +1010,7 @@ Public Class ClassFoto
     Sub MoveAlbum(ByVal node As TreeNode, ByVal kopieren As Boolean)
         FormMain.Cursor = Cursors.WaitCursor
         Try
-            ' Compares the node key (Name), not Text. Nodes added by CreateNotesAlbum have only
-            ' Text set.
-            If node.Name = "Eigene Bilder" Then
-                If My.Settings.VerzeichnisEinlesenStandard = True Then
-                    db2.SetPath(My.Computer.FileSystem.SpecialDirectories.MyPictures)
-                Else
-                    db2.SetPath(My.Settings.VerzeichnisEinlesen)
-                End If
-            Else
-                ' The album tree mirrors the folders under Datenverzeichnis, and TreeNode.FullPath
-                ' joins names with the default "\" separator.
-                db2.SetPath(Datenverzeichnis & "\" & node.FullPath)
-            End If
+            db2.SetPath(NodePfad(node))
 
 
             For Each bildinfo As Classbild In db.Bilderliste
