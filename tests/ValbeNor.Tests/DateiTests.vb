@@ -39,12 +39,15 @@ Public Class DateiTests
     End Sub
 
     <Fact>
-    Public Sub DrehenMacht30x20Zu20x30()
+    Public Sub DrehenMacht30x20Zu20x30OhneLizenzNurDurchDenCode()
         Ausführen(Sub()
                       Dim ordner As String = NeuerOrdner("DateiTestsDrehen")
                       Dim datei As String = NeuesBild(ordner, "d.jpg", 30, 20)
                       Zeige(ordner)
                       Klicke(Eintrag("d.jpg"))
+                      For Each befehl As ToolStripItem In {Haupt.BildLinksDrehenToolStripMenuItem, Haupt.BildRechtsDrehenToolStripMenuItem, Haupt.ToolStripButtonDrehenLinks, Haupt.ToolStripButtonDrehenRechts}
+                          Assert.False(befehl.Enabled, befehl.Name)
+                      Next
                       foto.Drehe(90)
                       Using bild As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(datei)))
                           Assert.Equal(New Size(20, 30), bild.Size)
