@@ -94,7 +94,7 @@ Public Class FormDiashow
 
         'Pos-1 mit -2 da Timer dreht ja schon um eins weiter!
         Pos = Pos - 2
-        If Pos < 0 Then Pos = db.Bilderliste.Count - 1
+        If Pos < 0 Then Pos = (Pos + db.Bilderliste.Count) Mod db.Bilderliste.Count
         CreateBmp()
         Pos = Pos + 1
         If Pos = db.Bilderliste.Count Then Pos = 0
@@ -116,13 +116,16 @@ Public Class FormDiashow
         Dim File As IO.FileInfo
         Timer1.Stop()
         Try
-            File = New IO.FileInfo(db.Bilderliste(Pos).Dateiname)
+            ' The picture on screen is at Pos - 1, wrapping to the last index when Pos is 0.
+            Dim tmp = Pos - 1
+            If tmp < 0 Then tmp = db.Bilderliste.Count - 1
+            File = New IO.FileInfo(db.Bilderliste(tmp).Dateiname)
             SaveFileDialog1.DefaultExt = File.Extension
             SaveFileDialog1.CheckPathExists = True
             SaveFileDialog1.FileName = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & File.Name
             SaveFileDialog1.Filter = "Bildfile (*" & File.Extension & ")|*" & File.Extension & "."
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                My.Computer.FileSystem.CopyFile(db.Bilderliste(Pos).Dateiname, SaveFileDialog1.FileName, True)
+                My.Computer.FileSystem.CopyFile(db.Bilderliste(tmp).Dateiname, SaveFileDialog1.FileName, True)
             End If
         Catch ex As Exception
             sf.Fehler("Fehler beim Speichern", ex.Message)

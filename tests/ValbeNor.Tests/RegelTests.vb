@@ -245,8 +245,9 @@ Public Class RegelTests
     End Sub
 
     <Fact>
-    Public Sub DiashowSpringtZurückAufDasLetzteUndLöschtMarkierteNachJa()
-        ' Löschen marks the picture on screen, the last one after Zurück; the close is posted so its question can be answered.
+    Public Sub DiashowSpringtZurückÜberDenAnfangUndLöschtMarkierteNachJa()
+        ' Löschen marks the picture on screen: Zurück from the first shows the last, Zurück again the one before it.
+        ' The close is posted so its question can be answered.
         Ausführen(Sub()
                       Dim ordner = NeuerOrdner("RegelTestsDiashow")
                       For i = 0 To 2
@@ -256,15 +257,48 @@ Public Class RegelTests
                       Antworte(Sub(f)
                                    Dim d = CType(f, FormDiashow)
                                    d.ZurückToolStripMenuItem.PerformClick()
+                                   d.ZurückToolStripMenuItem.PerformClick()
                                    d.LöschenToolStripMenuItem.PerformClick()
                                    d.BeginInvoke(New Action(AddressOf d.EndeToolStripMenuItem.PerformClick))
                                End Sub)
                       Antworte(Sub(f) f.DialogResult = DialogResult.Yes)
                       Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
                       Haupt.ToolStripButtonDiashow.PerformClick()
-                      Assert.Equal("d0.jpg,d1.jpg", Namen())
-                      Assert.False(File.Exists(Path.Combine(ordner, "d2.jpg")))
-                      Assert.True(File.Exists(Path.Combine(ordner, "d0.jpg")))
+                      Assert.Equal("d0.jpg,d2.jpg", Namen())
+                      Assert.False(File.Exists(Path.Combine(ordner, "d1.jpg")))
+                      Assert.True(File.Exists(Path.Combine(ordner, "d2.jpg")))
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DiashowSpeichertDasGezeigteBild()
+        ' Zurück from the first picture shows the last one, s2.
+        Ausführen(Sub()
+                      Dim ordner = NeuerOrdner("RegelTestsDiashowSpeichern")
+                      For i = 0 To 2
+                          File.SetLastWriteTime(NeuesBild(ordner, "s" & i & ".jpg", 30 + i), New Date(2001 + i, 1, 1))
+                      Next
+                      Zeige(ordner)
+                      Dim d As FormDiashow = Nothing
+                      Antworte(Sub(f)
+                                   d = CType(f, FormDiashow)
+                                   d.ZurückToolStripMenuItem.PerformClick()
+                                   d.BeginInvoke(New Action(AddressOf d.SpeichernToolStripMenuItem.PerformClick))
+                               End Sub)
+                      Dim ziel = Path.Combine(NeuerOrdner("RegelTestsGespeichert"), "kopie.jpg")
+                      ' The save dialog is Mono's own form: its file name box takes the target, then Save.
+                      Antworte(Sub(f)
+                                   For Each c As Control In f.Controls
+                                       If c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = ziel
+                                   Next
+                                   For Each c As Control In f.Controls
+                                       If c.Text = "Save" Then CType(c, Button).PerformClick()
+                                   Next
+                                   d.BeginInvoke(New Action(AddressOf d.EndeToolStripMenuItem.PerformClick))
+                               End Sub)
+                      Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
+                      Haupt.ToolStripButtonDiashow.PerformClick()
+                      Assert.Equal(File.ReadAllBytes(Path.Combine(ordner, "s2.jpg")), File.ReadAllBytes(ziel))
                   End Sub)
     End Sub
 
