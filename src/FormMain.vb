@@ -520,6 +520,8 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub TreeView_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles TreeViewUngeordnet.NodeMouseClick, TreeViewAlbum.NodeMouseClick
+        ' A right click selects its node, so the context menu acts on it.
+        If e.Button = MouseButtons.Right Then CType(sender, TreeView).SelectedNode = e.Node
         ' A click on the node that is still selected raises no AfterSelect; it shows its folder again.
         If e.Button = MouseButtons.Left And e.Node Is CType(sender, TreeView).SelectedNode Then TreeView_AfterSelect(sender, New TreeViewEventArgs(e.Node))
     End Sub

@@ -87,6 +87,23 @@ Public Class AlbumTests
     End Sub
 
     <Fact>
+    Public Sub RechtsklickLässtDasKontextmenüDasGeklickteAlbumLöschen()
+        Ausführen(Sub()
+                      Album("AlbumTestsBleibt")
+                      Album("AlbumTestsGeklickt")
+                      Haupt.TreeViewAlbum.SelectedNode = Knoten(Haupt.TreeViewAlbum.Nodes, "AlbumTestsBleibt")
+                      Warten()
+                      Dim node As TreeNode = Knoten(Haupt.TreeViewAlbum.Nodes, "AlbumTestsGeklickt")
+                      Auslösen(Haupt.TreeViewAlbum, "NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, node.Bounds.X + 2, node.Bounds.Y + 2))
+                      Warten()
+                      Antworte(Sub(f) f.DialogResult = DialogResult.Yes)
+                      Haupt.ContextLöschenToolStripMenuItem.PerformClick()
+                      Assert.False(Directory.Exists(Ordner("AlbumTestsGeklickt")))
+                      Assert.True(Directory.Exists(Ordner("AlbumTestsBleibt")))
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UmbenennenBenenntDenOrdnerUmUndBehältBilderUndKatalog()
         Ausführen(Sub()
                       Dim node As TreeNode = Album("AlbumTestsAlt")
