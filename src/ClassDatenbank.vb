@@ -444,6 +444,7 @@ Public Class ClassDatenbank
 
     Public Sub SortierenDatum()
         db.Bilderliste.Sort()
+        foto.SpeichernToDo = True
         foto.PaintInit()
     End Sub
 

@@ -1247,6 +1247,7 @@ Public Class ClassFoto
             End If
 
         End If
+        foto.SpeichernToDo = True
         FormMain.PictureBoxAnzeige.Refresh()
 
     End Sub

@@ -120,6 +120,39 @@ Public Class RegelTests
     End Sub
 
     <Fact>
+    Public Sub AnsEndeVerschobenBleibtNachDemNächstenBesuch()
+        Ausführen(Sub()
+                      Dim ordner = NeuerOrdner("RegelTestsEnde")
+                      For i = 0 To 2
+                          File.SetLastWriteTime(NeuesBild(ordner, "e" & i & ".jpg"), New Date(2001 + i, 1, 1))
+                      Next
+                      Zeige(ordner)
+                      Wiederkommen(ordner)
+                      Klicke(Bild("e0.jpg"))
+                      Haupt.BildAnDasEndeVerschiebenToolStripMenuItem.PerformClick()
+                      Wiederkommen(ordner)
+                      Assert.Equal("e1.jpg,e2.jpg,e0.jpg", Namen())
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NachDatumSortiertBleibtNachDemNächstenBesuch()
+        ' A file added later goes last, however old it is.
+        Ausführen(Sub()
+                      Dim ordner = NeuerOrdner("RegelTestsDatum")
+                      File.SetLastWriteTime(NeuesBild(ordner, "neu.jpg"), #3/1/2015#)
+                      Zeige(ordner)
+                      File.SetLastWriteTime(NeuesBild(ordner, "alt.jpg"), #3/1/2010#)
+                      Haupt.AnsichtAktualisierenToolStripMenuItem.PerformClick()
+                      Wiederkommen(ordner)
+                      Assert.Equal("neu.jpg,alt.jpg", Namen())
+                      Haupt.SortiereAlleBilderNachDatumToolStripMenuItem.PerformClick()
+                      Wiederkommen(ordner)
+                      Assert.Equal("alt.jpg,neu.jpg", Namen())
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FünfhundertBilderGebenDreiSeitenAusgeblendeteZählenNurWennGezeigt()
         ' 240 pictures fill a page, so 480 visible pictures make two full pages.
         Ausführen(Sub()
@@ -306,6 +339,12 @@ Public Class RegelTests
         foto.PaintInit(ordner)
         Warten()
         Haupt.PictureBoxAnzeige.Refresh()
+    End Sub
+
+    ''' <summary>Shows another folder, which saves this one's catalogue, and this one again.</summary>
+    Private Shared Sub Wiederkommen(ByVal ordner As String)
+        Zeige(foto.Datenverzeichnis & "\Sammelordner")
+        Zeige(ordner)
     End Sub
 
     Private Shared Function Bild(ByVal name As String) As Classbild
