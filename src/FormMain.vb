@@ -122,6 +122,9 @@ Partial Public Class FormMain
         Dim rechteck As Rectangle
         Dim hoch, quer As Single
         Dim faktor As Single
+        ' Mono leaves PrintableArea empty; the page bounds stand in for it.
+        Dim bereich As RectangleF = e.PageSettings.PrintableArea
+        If bereich.IsEmpty Then bereich = e.PageBounds
 
 
         ' Each page prints the first picture still flagged Bearbeiten and then clears its flag.
@@ -137,8 +140,8 @@ Partial Public Class FormMain
                 rechteck = New Rectangle()
                 rechteck.Height = e.PageBounds.Height
                 rechteck.Width = e.PageBounds.Width
-                hoch = Math.Max(e.PageSettings.PrintableArea.X, e.PageBounds.Height - e.PageSettings.PrintableArea.X - e.PageSettings.PrintableArea.Width)
-                quer = Math.Max(e.PageSettings.PrintableArea.Y, e.PageBounds.Width - e.PageSettings.PrintableArea.Y - e.PageSettings.PrintableArea.Height)
+                hoch = Math.Max(bereich.X, e.PageBounds.Height - bereich.X - bereich.Width)
+                quer = Math.Max(bereich.Y, e.PageBounds.Width - bereich.Y - bereich.Height)
                 rechteck.Height = CInt(rechteck.Height - (hoch * 2 + 2))
                 rechteck.Width = CInt(rechteck.Width - (quer * 2 + 2))
                 e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
@@ -152,7 +155,7 @@ Partial Public Class FormMain
                 ' Keeps the picture's aspect ratio. A 4000x3000 picture gives a factor of 1.333,
                 ' so a height of 1000 allows a width of 1333.
                 faktor = CSng(fotografik.Width / fotografik.Height)
-                If e.PageSettings.PrintableArea.Height / e.PageSettings.PrintableArea.Width > faktor Then
+                If bereich.Height / bereich.Width > faktor Then
                     rechteck.Width = CInt(rechteck.Height * faktor)
                 Else
                     rechteck.Height = CInt(rechteck.Width / faktor)

@@ -224,7 +224,13 @@ Public Class HauptfensterTests
     <Fact>
     Public Sub ZweiSelektierteBilderDruckenAufZweiSeiten()
         Ausführen(Sub()
-                      Album("Drucken", "d1.jpg", "d2.jpg", "d3.jpg")
+                      Dim ordner As String = Album("Drucken", "d1.jpg", "d2.jpg", "d3.jpg")
+                      Using links As New Bitmap(30, 20)
+                          Dim g As Graphics = Graphics.FromImage(links)
+                          g.Clear(Color.Blue)
+                          g.FillRectangle(Brushes.Red, 0, 0, 15, 20)
+                          links.Save(ordner & "/d2.jpg", Imaging.ImageFormat.Jpeg)
+                      End Using
                       Zeige("Drucken")
                       Klicke(Bild("d1.jpg"))
                       Taste(Keys.ControlKey, True)
@@ -234,12 +240,18 @@ Public Class HauptfensterTests
                       foto.SetBearbeiten()
                       Dim seiten As Integer
                       Dim e As Printing.PrintPageEventArgs
+                      Dim seite As Bitmap
                       Do
                           seiten += 1
-                          e = New Printing.PrintPageEventArgs(Graphics.FromImage(New Bitmap(110, 85)), New Rectangle(10, 10, 90, 65), New Rectangle(0, 0, 110, 85), New Printing.PageSettings())
+                          seite = New Bitmap(110, 85)
+                          e = New Printing.PrintPageEventArgs(Graphics.FromImage(seite), New Rectangle(10, 10, 90, 65), New Rectangle(0, 0, 110, 85), New Printing.PageSettings())
                           Auslösen(Haupt.PrintDocument1, "PrintPage", e)
                       Loop While e.HasMorePages And seiten < 5
                       Assert.Equal(2, seiten)
+                      ' Mono's PageSettings has an empty PrintableArea. d2, red on its left, lies upright inside the page.
+                      Assert.Equal(0, seite.GetPixel(2, 2).A)
+                      Assert.True(seite.GetPixel(35, 42).R > 200 And seite.GetPixel(35, 42).B < 100, seite.GetPixel(35, 42).ToString())
+                      Assert.True(seite.GetPixel(75, 42).B > 200 And seite.GetPixel(75, 42).R < 100, seite.GetPixel(75, 42).ToString())
                   End Sub)
     End Sub
 
