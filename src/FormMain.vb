@@ -510,6 +510,10 @@ Partial Public Class FormMain
         If WindowState <> FormWindowState.Maximized Then My.Settings.FormMainSize = ClientSize
         My.Settings.SplitterBilder = SplitContainer1.SplitterDistance
         My.Settings.SplitterAlbum = SplitContainer2.SplitterDistance
+        ' Mono saves a setting that was only read as empty; assigned its own value, it keeps it.
+        For Each p As System.Configuration.SettingsProperty In My.Settings.Properties
+            If p.Attributes.ContainsKey(GetType(System.Configuration.UserScopedSettingAttribute)) Then My.Settings(p.Name) = My.Settings(p.Name)
+        Next
     End Sub
 
     Private Sub TreeView_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeViewUngeordnet.AfterSelect, TreeViewAlbum.AfterSelect

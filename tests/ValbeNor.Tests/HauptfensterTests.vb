@@ -222,6 +222,22 @@ Public Class HauptfensterTests
     End Sub
 
     <Fact>
+    Public Sub SchließenBehältAuchDieNurGelesenenEinstellungen()
+        ' Mono saves a setting that the program only read as empty.
+        Ausführen(Sub()
+                      Album("Einstellungen")
+                      Zeige("Einstellungen")
+                      Dim verzeichnis As String = Einstellungen.Datenverzeichnis
+                      Dim letzter As String = Einstellungen.LetzterPfadAlbum
+                      Auslösen(Haupt, "FormClosing", New FormClosingEventArgs(CloseReason.UserClosing, False))
+                      Einstellungen.Save()
+                      Einstellungen.Reload()
+                      Assert.Equal(verzeichnis, Einstellungen.Datenverzeichnis)
+                      Assert.Equal(letzter, Einstellungen.LetzterPfadAlbum)
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ZweiSelektierteBilderDruckenAufZweiSeiten()
         Ausführen(Sub()
                       Dim ordner As String = Album("Drucken", "d1.jpg", "d2.jpg", "d3.jpg")

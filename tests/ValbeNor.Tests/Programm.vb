@@ -37,6 +37,8 @@ Friend Module Programm
                 Bilderordner = Path.Combine(Path.GetTempPath(), "valbenor-" & Guid.NewGuid().ToString("N"))
                 Directory.CreateDirectory(Bilderordner)
                 Environment.SetEnvironmentVariable("XDG_PICTURES_DIR", Bilderordner)
+                ' The settings that a test saves go into this run's own user.config.
+                Environment.SetEnvironmentVariable("XDG_DATA_HOME", Bilderordner & "-daten")
                 Dim faden As New Thread(Sub()
                                             For Each auftrag As Action In Aufträge.GetConsumingEnumerable()
                                                 auftrag()
