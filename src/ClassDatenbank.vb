@@ -204,9 +204,9 @@ Public Class ClassDatenbank
 
 #Region "Speichern"
 
-    Public Sub speichern()
+    Public Sub speichern(ByVal SpeichernToDo As Boolean, ByVal SpeichernBilderToDo As Boolean)
         If Pfad <> "suchen" Then
-            If foto.SpeichernToDo Then
+            If SpeichernToDo Then
                 Try
                     Dim anzahlBilder As Integer
                     Dim dt As DataTable = DsSpeichernXML.Tables("Bilder")
@@ -233,12 +233,10 @@ Public Class ClassDatenbank
                     DsSpeichernXML.Tables("Bilder").WriteXml(PfadSpeichernXML & "\SYDENOR-Thumb.xml", XmlWriteMode.WriteSchema)
                 Catch ex As Exception
                 End Try
-                foto.SpeichernToDo = False
             End If
 
             Try
-                If foto.SpeichernBilderToDo Then
-                    foto.SpeichernBilderToDo = False
+                If SpeichernBilderToDo Then
                     Dim dt As DataTable = DsSpeichernXML.Tables("Bitmap")
                     For Each datei As Classbild In BilderlisteSpeichern
                         ' Hidden pictures and pictures without an image are left out of
@@ -254,7 +252,6 @@ Public Class ClassDatenbank
                     dt = Nothing
                     DsSpeichernXML.Tables("Bitmap").WriteXml(PfadSpeichernXML & "\SYDENOR-ThumbImg.xml", XmlWriteMode.WriteSchema)
                 End If
-                foto.SpeichernBilderToDo = False
             Catch ex As Exception
             End Try
             BilderlisteSpeichern.Clear()
@@ -479,7 +476,11 @@ Public Class ClassDatenbank
                 ' next folder. The Classbild objects themselves are shared, not copied.
                 db.Clone()
                 db.PfadSpeichernXML = Pfad
-                FormMain.BackgroundWorkerSpeichern.RunWorkerAsync()
+                ' The save takes the folder's flags along, so the flags that the next folder sets
+                ' stay for that folder.
+                FormMain.BackgroundWorkerSpeichern.RunWorkerAsync(New Boolean() {foto.SpeichernToDo, foto.SpeichernBilderToDo})
+                foto.SpeichernToDo = False
+                foto.SpeichernBilderToDo = False
             End If
         End If
     End Sub

@@ -1115,7 +1115,7 @@ Public Class ClassFoto
             ' next call starts with an empty list.
             db2.Clone()
             db2.PfadSpeichernXML = db2.Pfad
-            db2.speichern()
+            db2.speichern(foto.SpeichernToDo, foto.SpeichernBilderToDo)
             db2.Pfad = ""
             db2.PfadSpeichernXML = ""
             db2.Bilderliste.Clear()

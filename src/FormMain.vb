@@ -254,7 +254,7 @@ Partial Public Class FormMain
     Private Sub BackgroundWorkerSpeichern_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerSpeichern.DoWork
         ' Saves only when a target path was set.
         If db.PfadSpeichernXML <> "" Then
-            db.speichern()
+            db.speichern(e.Argument(0), e.Argument(1))
         End If
     End Sub
 

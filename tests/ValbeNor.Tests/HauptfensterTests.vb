@@ -238,6 +238,24 @@ Public Class HauptfensterTests
     End Sub
 
     <Fact>
+    Public Sub OrdnerOhneKatalogZeigtBeimNächstenBesuchSeineBilder()
+        ' The save of the folder left, 300 pictures long, runs beside the next folder's first scan and must not clear what that scan marked.
+        Ausführen(Sub()
+                      Dim a As String = Album("Folge-A")
+                      For i = 1 To 300
+                          NeuesBild(a, i & ".jpg")
+                      Next
+                      Dim b As String = Album("Folge-B", "b1.jpg", "b2.jpg", "b3.jpg")
+                      Album("Folge-C")
+                      For Each name As String In {"Folge-A", "Folge-B", "Folge-C", "Folge-B"}
+                          Zeige(name)
+                      Next
+                      Assert.Equal("b1.jpg b2.jpg b3.jpg", Namen())
+                      Assert.True(File.Exists(b & "/SYDENOR-Thumb.xml"))
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ZweiSelektierteBilderDruckenAufZweiSeiten()
         Ausführen(Sub()
                       Dim ordner As String = Album("Drucken", "d1.jpg", "d2.jpg", "d3.jpg")
