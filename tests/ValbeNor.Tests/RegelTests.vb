@@ -319,14 +319,12 @@ Public Class RegelTests
                                    d.BeginInvoke(New Action(AddressOf d.SpeichernToolStripMenuItem.PerformClick))
                                End Sub)
                       Dim ziel = Path.Combine(NeuerOrdner("RegelTestsGespeichert"), "kopie.jpg")
-                      ' The save dialog is Mono's own form: its file name box takes the target, then Save.
+                      ' The save dialog is Mono's own form: its file name box takes the target, then its accept button.
                       Antworte(Sub(f)
                                    For Each c As Control In f.Controls
                                        If c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = ziel
                                    Next
-                                   For Each c As Control In f.Controls
-                                       If c.Text = "Save" Then CType(c, Button).PerformClick()
-                                   Next
+                                   CType(f.AcceptButton, Button).PerformClick()
                                    d.BeginInvoke(New Action(AddressOf d.EndeToolStripMenuItem.PerformClick))
                                End Sub)
                       Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
