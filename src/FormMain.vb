@@ -330,7 +330,9 @@ Partial Public Class FormMain
                         bild.Breite = thumb.Breite
                         bild.Höhe = thumb.Höhe
                         bild.DatumGeändert = thumb.DatumGeändert
-                        bild.BildJpgByte = db.ImageToBytes(bild.Bild)
+                        ' Encodes the loader's own copy: the form's thread may already draw bild.Bild,
+                        ' and libgdiplus does not guard one image used by two threads.
+                        bild.BildJpgByte = db.ImageToBytes(thumb.Bild)
 
                         bildneu = True
                         If bild.X2 > 0 Then
