@@ -1317,7 +1317,8 @@ Public Class ClassFoto
                     If System.IO.File.Exists(result.Dateiname) = True Then
                         Dim datumerstellt As DateTime = IO.File.GetCreationTime(result.Dateiname)
                         Dim MyImage As Image
-                        MyImage = Image.FromFile(result.Dateiname)
+                        ' Read from memory, so the file is not held open while it is replaced.
+                        MyImage = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(result.Dateiname)))
 
                         If grad = 270 Then
                             MyImage.RotateFlip(RotateFlipType.Rotate270FlipNone)
@@ -1326,7 +1327,7 @@ Public Class ClassFoto
                         End If
                         My.Computer.FileSystem.DeleteFile(result.Dateiname, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
 
-                        MyImage.Save(result.Dateiname, Imaging.ImageFormat.Jpeg)
+                        MyImage.Save(result.Dateiname, MyImage.RawFormat)
                         IO.File.SetCreationTime(result.Dateiname, datumerstellt)
                         MyImage.Dispose()
 

@@ -43,6 +43,9 @@ Public Class DateiTests
         Ausführen(Sub()
                       Dim ordner As String = NeuerOrdner("DateiTestsDrehen")
                       Dim datei As String = NeuesBild(ordner, "d.jpg", 30, 20)
+                      Using png As New Bitmap(30, 20)
+                          png.Save(Path.Combine(ordner, "p.png"), Imaging.ImageFormat.Png)
+                      End Using
                       Zeige(ordner)
                       Klicke(Eintrag("d.jpg"))
                       For Each befehl As ToolStripItem In {Haupt.BildLinksDrehenToolStripMenuItem, Haupt.BildRechtsDrehenToolStripMenuItem, Haupt.ToolStripButtonDrehenLinks, Haupt.ToolStripButtonDrehenRechts}
@@ -53,6 +56,10 @@ Public Class DateiTests
                           Assert.Equal(New Size(20, 30), bild.Size)
                       End Using
                       Assert.Equal(30, Eintrag("d.jpg").Höhe)
+                      ' A PNG stays a PNG: its file starts with &H89, a JPEG's with &HFF.
+                      Klicke(Eintrag("p.png"))
+                      foto.Drehe(90)
+                      Assert.Equal(CByte(&H89), File.ReadAllBytes(Path.Combine(ordner, "p.png"))(0))
                   End Sub)
     End Sub
 
