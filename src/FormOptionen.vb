@@ -78,31 +78,36 @@ Public Class FormOptionen
     Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
         ' There are three cases: default to custom, custom to default, and custom to another
         ' custom folder. If No is chosen, the settings and the album stay as they were.
-        If My.Settings.VerzeichnisAlbumStandard And (Not Me.RadioButtonV1a.Checked) Then
-            If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                My.Settings.VerzeichnisAlbumStandard = False
-                My.Settings.VerzeichnisAlbum = Me.TextBoxV1.Text
-                My.Computer.FileSystem.MoveDirectory(foto.Datenverzeichnis, My.Settings.VerzeichnisAlbum, FileIO.UIOption.AllDialogs)
-                foto.Datenverzeichnis = My.Settings.VerzeichnisAlbum
+        ' The settings change only after the album has been moved, so a cancelled or failed move
+        ' leaves them as they were.
+        Try
+            If My.Settings.VerzeichnisAlbumStandard And (Not Me.RadioButtonV1a.Checked) Then
+                If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                    My.Computer.FileSystem.MoveDirectory(foto.Datenverzeichnis, Me.TextBoxV1.Text, FileIO.UIOption.AllDialogs)
+                    My.Settings.VerzeichnisAlbumStandard = False
+                    My.Settings.VerzeichnisAlbum = Me.TextBoxV1.Text
+                    foto.Datenverzeichnis = My.Settings.VerzeichnisAlbum
+                End If
+            ElseIf (Not My.Settings.VerzeichnisAlbumStandard) And Me.RadioButtonV1a.Checked Then
+                If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                    ' The move target is the default folder under My Pictures.
+                    My.Computer.FileSystem.MoveDirectory(My.Settings.VerzeichnisAlbum, My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis, FileIO.UIOption.AllDialogs)
+                    My.Settings.VerzeichnisAlbumStandard = True
+                    foto.Datenverzeichnis = My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis
+                    ' An empty VerzeichnisAlbum means no custom album folder is set.
+                    My.Settings.VerzeichnisAlbum = ""
+                End If
+            ElseIf (Not My.Settings.VerzeichnisAlbumStandard) And (Not Me.RadioButtonV1a.Checked) And (Not Me.TextBoxV1.Text = My.Settings.VerzeichnisAlbum) Then
+                If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                    My.Computer.FileSystem.MoveDirectory(foto.Datenverzeichnis, Me.TextBoxV1.Text, FileIO.UIOption.AllDialogs)
+                    My.Settings.VerzeichnisAlbumStandard = False
+                    My.Settings.VerzeichnisAlbum = Me.TextBoxV1.Text
+                    foto.Datenverzeichnis = My.Settings.VerzeichnisAlbum
+                End If
             End If
-        ElseIf (Not My.Settings.VerzeichnisAlbumStandard) And Me.RadioButtonV1a.Checked Then
-            If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                My.Settings.VerzeichnisAlbumStandard = True
-                ' foto.Datenverzeichnis is set first because it is the move target here, the
-                ' default folder under My Pictures.
-                foto.Datenverzeichnis = My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis
-                My.Computer.FileSystem.MoveDirectory(My.Settings.VerzeichnisAlbum, foto.Datenverzeichnis, FileIO.UIOption.AllDialogs)
-                ' An empty VerzeichnisAlbum means no custom album folder is set.
-                My.Settings.VerzeichnisAlbum = ""
-            End If
-        ElseIf (Not My.Settings.VerzeichnisAlbumStandard) And (Not Me.RadioButtonV1a.Checked) And (Not Me.TextBoxV1.Text = My.Settings.VerzeichnisAlbum) Then
-            If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                My.Settings.VerzeichnisAlbumStandard = False
-                My.Settings.VerzeichnisAlbum = Me.TextBoxV1.Text
-                My.Computer.FileSystem.MoveDirectory(foto.Datenverzeichnis, My.Settings.VerzeichnisAlbum, FileIO.UIOption.AllDialogs)
-                foto.Datenverzeichnis = My.Settings.VerzeichnisAlbum
-            End If
-        End If
+        Catch ex As Exception
+            sf.Fehler(ex.Message, "Verzeichnisverlagerung")
+        End Try
         ' The scan folder is only stored in the settings. No files are moved.
         If My.Settings.VerzeichnisEinlesenStandard And (Not Me.RadioButtonV2a.Checked) Then
             If MessageBox.Show("Soll das Einleseverzeichnis wirklich verändert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then

@@ -155,14 +155,28 @@ Public Class DateiTests
                       Dim daten As String = foto.Datenverzeichnis
                       Dim ziel As String = Path.Combine(Path.GetTempPath(), "valbenor-DateiTests-" & Guid.NewGuid().ToString("N"))
                       Directory.CreateDirectory(ziel)
+                      Dim verlagere = Sub(neu As String)
+                                          Antworte(Sub(f)
+                                                       Dim optionen As FormOptionen = CType(f, FormOptionen)
+                                                       optionen.RadioButtonV1b.Checked = True
+                                                       optionen.TextBoxV1.Text = neu
+                                                       optionen.BeginInvoke(New Action(Sub() optionen.ButtonOk.PerformClick()))
+                                                   End Sub)
+                                          Antworte(Sub(f) f.DialogResult = DialogResult.Yes)
+                                      End Sub
                       Try
+                          ' A folder inside the album can't take it: the error is shown, and album and settings stay.
+                          verlagere(Path.Combine(daten, "Urlaub"))
                           Antworte(Sub(f)
-                                       Dim optionen As FormOptionen = CType(f, FormOptionen)
-                                       optionen.RadioButtonV1b.Checked = True
-                                       optionen.TextBoxV1.Text = ziel
-                                       optionen.BeginInvoke(New Action(Sub() optionen.ButtonOk.PerformClick()))
+                                       Assert.IsType(Of FormFehler)(f)
+                                       f.Close()
                                    End Sub)
-                          Antworte(Sub(f) f.DialogResult = DialogResult.Yes)
+                          Haupt.OptionenToolStripMenuItem1.PerformClick()
+                          Assert.Equal(daten, foto.Datenverzeichnis)
+                          Assert.True(Einstellungen.VerzeichnisAlbumStandard)
+                          Assert.True(Directory.Exists(Path.Combine(daten, "Urlaub")))
+                          verlagere(ziel)
+                          Global.ValbeNor.My.MyProject.Forms.FormOptionen = Nothing
                           Haupt.OptionenToolStripMenuItem1.PerformClick()
                           Assert.True(Directory.Exists(Path.Combine(ziel, "Urlaub")))
                           Assert.False(Directory.Exists(daten))
