@@ -21,7 +21,8 @@ Public Class FormDiashow
     Private Sub FormDiashow_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim Datei As Classbild
         Timer1.Stop()
-        Bmp.Dispose()
+        ' With an empty list no picture was ever made.
+        If IsNothing(Bmp) = False Then Bmp.Dispose()
         Bmp = Nothing
         Pos = 0
         If IsNothing(Me.BackgroundImage) = False Then Me.BackgroundImage.Dispose()
@@ -187,11 +188,13 @@ Public Class FormDiashow
                 Bmp = New System.Drawing.Bitmap(Me.Width, CInt(tbmp.Height * (Me.Width / tbmp.Width)), Imaging.PixelFormat.Format32bppArgb)
                 Dim g As Graphics = Graphics.FromImage(Bmp)
                 g.DrawImage(tbmp, 0, 0, Bmp.Width, Bmp.Height)
+                g.Dispose()
             Else
                 'nach höhe anpassen
                 Bmp = New System.Drawing.Bitmap(CInt(tbmp.Width * (Me.Height / tbmp.Height)), Me.Height, Imaging.PixelFormat.Format32bppArgb)
                 Dim g As Graphics = Graphics.FromImage(Bmp)
                 g.DrawImage(tbmp, 0, 0, Bmp.Width, Bmp.Height)
+                g.Dispose()
             End If
             ' A Bitmap made from a file keeps that file open until it is disposed.
             tbmp.Dispose()

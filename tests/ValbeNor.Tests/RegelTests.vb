@@ -300,6 +300,12 @@ Public Class RegelTests
                       Assert.Equal("d0.jpg,d2.jpg", Namen())
                       Assert.False(File.Exists(Path.Combine(ordner, "d1.jpg")))
                       Assert.True(File.Exists(Path.Combine(ordner, "d2.jpg")))
+                      ' On an empty folder the show has no picture, and closes all the same.
+                      Zeige(NeuerOrdner("RegelTestsDiashowLeer"))
+                      Antworte(Sub(f) f.BeginInvoke(New Action(AddressOf CType(f, FormDiashow).EndeToolStripMenuItem.PerformClick)))
+                      Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
+                      Haupt.ToolStripButtonDiashow.PerformClick()
+                      Assert.Equal(0, db.Bilderliste.Count)
                   End Sub)
     End Sub
 
