@@ -164,6 +164,7 @@ Partial Public Class FormMain
                 rechteck.X = e.PageBounds.Width \ 2 - rechteck.Width \ 2
                 rechteck.Y = e.PageBounds.Height \ 2 - rechteck.Height \ 2
                 e.Graphics.DrawImage(fotografik, rechteck)
+                fotografik.Dispose()
                 If e.PageSettings.HardMarginX > 0 Or e.PageSettings.HardMarginY > 0 Then
                     e.Graphics.DrawRectangle(Pens.Black, rechteck)
                 End If
