@@ -13,6 +13,8 @@ Public Class ClassDatenbank
     Private s1 As String
     Private s2 As String
     Public CheckPath As New List(Of String)
+    ' The message of the last save whose catalogue could not be written, else empty.
+    Public SpeichernFehler As String = ""
 
     Public Property Pfad() As String
         Get
@@ -205,6 +207,7 @@ Public Class ClassDatenbank
 #Region "Speichern"
 
     Public Sub speichern(ByVal SpeichernToDo As Boolean, ByVal SpeichernBilderToDo As Boolean)
+        SpeichernFehler = ""
         If Pfad <> "suchen" Then
             If SpeichernToDo Then
                 Try
@@ -232,6 +235,7 @@ Public Class ClassDatenbank
                     ' Bild back typed.
                     DsSpeichernXML.Tables("Bilder").WriteXml(PfadSpeichernXML & "\SYDENOR-Thumb.xml", XmlWriteMode.WriteSchema)
                 Catch ex As Exception
+                    SpeichernFehler = ex.Message
                 End Try
             End If
 

@@ -1116,6 +1116,7 @@ Public Class ClassFoto
             db2.Clone()
             db2.PfadSpeichernXML = db2.Pfad
             db2.speichern(foto.SpeichernToDo, foto.SpeichernBilderToDo)
+            If db2.SpeichernFehler <> "" Then sf.Fehler(db2.SpeichernFehler, "Speichern")
             db2.Pfad = ""
             db2.PfadSpeichernXML = ""
             db2.Bilderliste.Clear()

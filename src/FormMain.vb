@@ -262,6 +262,7 @@ Partial Public Class FormMain
     Private Sub BackgroundWorkerSpeichern_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerSpeichern.RunWorkerCompleted
         ' Clearing the path keeps a later run from saving again until a new path is set.
         db.PfadSpeichernXML = ""
+        If db.SpeichernFehler <> "" Then sf.Fehler(db.SpeichernFehler, "Speichern")
     End Sub
     Private Sub AlbumverzeichnisAnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlbumverzeichnisAnzeigenToolStripMenuItem.Click
         Process.Start(foto.Datenverzeichnis)
