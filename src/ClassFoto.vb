@@ -1045,7 +1045,7 @@ Public Class ClassFoto
                                 Dim tmpBn As Classbild = bildinfo.Clone()
                                 Dim Fertig As Boolean = False
                                 Dim Fehleranzahl As Integer = 0
-                                If kopieren = True Or System.IO.File.GetAttributes(bildinfo.Dateiname) = FileAttributes.ReadOnly Then
+                                If kopieren = True Or (System.IO.File.GetAttributes(bildinfo.Dateiname) And FileAttributes.ReadOnly) = FileAttributes.ReadOnly Then
                                     ' Tries at most three times, with sf.pause(1) after each
                                     ' failure.
                                     Do While Not Fertig And Fehleranzahl < 3
@@ -1068,11 +1068,17 @@ Public Class ClassFoto
                                         End Try
                                     Loop
                                 End If
-                                tmpBn.Dateiname = neuname
-                                tmpBn.SetKey()
-                                db2.Bilderliste.Add(tmpBn)
+                                If Fertig Then
+                                    tmpBn.Dateiname = neuname
+                                    tmpBn.SetKey()
+                                    db2.Bilderliste.Add(tmpBn)
 
-                                foto.SpeichernToDo = True
+                                    foto.SpeichernToDo = True
+                                Else
+                                    ' A picture that could not be moved is unselected, so the
+                                    ' removal pass below keeps it.
+                                    bildinfo.Selektiert = False
+                                End If
                             End If
                         End If
                     Else
