@@ -890,7 +890,7 @@ Public Class ClassFoto
 
     ''' <summary>
     ''' Same two passes as LöscheSelektierteBilder, but matching by file name; every entry with that
-    ''' name is removed.
+    ''' name is removed, unless its file could not be deleted.
     ''' </summary>
     Sub LöscheBild(ByVal filename As String)
         FormMain.Cursor = Cursors.WaitCursor
@@ -902,6 +902,9 @@ Public Class ClassFoto
                         My.Computer.FileSystem.DeleteFile(bildinfo.Dateiname, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                     Catch ex As Exception
                         bildinfo.Selektiert = False
+                        ' The removal pass below matches by name, so a file that could not be deleted
+                        ' skips it: the error goes to the handler below.
+                        Throw
                     End Try
                 End If
             Next

@@ -116,6 +116,7 @@ Public Class FormAnsicht
                 ' Always redraws from the original bild, not the previous bmp, so repeated zooming
                 ' does not build up scaling loss.
                 grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
+                grafik.Dispose()
                 PictureBoxAnzeige.Width = bmp.Width
                 PictureBoxAnzeige.Height = bmp.Height
                 PictureBoxAnzeige.Image = bmp
@@ -128,6 +129,7 @@ Public Class FormAnsicht
                 bmp = New Bitmap(PictureBoxAnzeige.Width, PictureBoxAnzeige.Height, PixelFormat.Format32bppArgb)
                 Dim grafik As Graphics = Graphics.FromImage(bmp)
                 grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
+                grafik.Dispose()
                 PictureBoxAnzeige.Width = bmp.Width
                 PictureBoxAnzeige.Height = bmp.Height
                 PictureBoxAnzeige.Image = bmp
@@ -176,10 +178,13 @@ Public Class FormAnsicht
                 PictureBoxAnzeige.Width = 1
                 PictureBoxAnzeige.Height = 1
                 Panelanzeige.AutoScrollPosition = New Point(0, 0)
+                ' The new photo is read first, so after a file that is no image bild still holds a
+                ' photo for the zoom.
+                Dim neu As Image = Image.FromFile(Text)
                 If Not IsNothing(bild) Then
                     bild.Dispose()
                 End If
-                bild = Image.FromFile(Text)
+                bild = neu
                 PictureBoxAnzeige.Left = 0
                 PictureBoxAnzeige.Top = 0
                 PictureBoxAnzeige.Width = bild.Width
@@ -188,15 +193,18 @@ Public Class FormAnsicht
                 Me.Panelanzeige.HorizontalScroll.Value = 0
                 ' Fits the image to the panel along whichever side is relatively longer. For
                 ' example, a 4000x3000 photo in an 800x500 panel gives 667x500.
+                If Not IsNothing(bmp) Then bmp.Dispose()
                 If (bild.Width / bild.Height) > (Panelanzeige.Width / Panelanzeige.Height) Then
                     bmp = New Bitmap(Panelanzeige.Width, CInt(bild.Height * (Panelanzeige.Width / bild.Width)), PixelFormat.Format32bppArgb)
                     Dim grafik As Graphics = Graphics.FromImage(bmp)
                     grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
+                    grafik.Dispose()
 
                 Else
                     bmp = New Bitmap(CInt(bild.Width * (Panelanzeige.Height / bild.Height)), Panelanzeige.Height, PixelFormat.Format32bppArgb)
                     Dim grafik As Graphics = Graphics.FromImage(bmp)
                     grafik.DrawImage(bild, 0, 0, bmp.Width, bmp.Height)
+                    grafik.Dispose()
                 End If
                 PictureBoxAnzeige.Width = bmp.Width
                 PictureBoxAnzeige.Height = bmp.Height
