@@ -615,15 +615,20 @@ Public Class ClassFoto
 
                 cnt2 = 0
                 Y = -1
-                ' The page start is a list index, (SeiteIndex - 1) * MaxBilder; page 2 starts at
-                ' index 240. Hidden pictures count toward that index but not toward cnt2. Y is
-                ' reused to hold the first shown index from there, and stays -1 if none is shown.
-                For cnt1 = SeiteIndex * MaxBilder - MaxBilder To db.Bilderliste.Count - 1
+                ' The page start counts shown pictures, (SeiteIndex - 1) * MaxBilder of them are
+                ' skipped; page 2 starts at the 241st shown picture. r counts down the ones to skip.
+                ' Y is reused to hold the first shown index from there, and stays -1 if none is shown.
+                r = SeiteIndex * MaxBilder - MaxBilder
+                For cnt1 = 0 To db.Bilderliste.Count - 1
 
                     If db.Bilderliste.Item(cnt1).Ausgeblendet = False Or FormMain.AusgeblendeteBilderToolStripMenuItem.Checked Then
-                        cnt2 = cnt2 + 1
-                        If Y = -1 Then
-                            Y = cnt1
+                        If r > 0 Then
+                            r = r - 1
+                        Else
+                            cnt2 = cnt2 + 1
+                            If Y = -1 Then
+                                Y = cnt1
+                            End If
                         End If
                     End If
                     If cnt2 = MaxBilder Then Exit For
