@@ -688,19 +688,21 @@ Public Class ClassFoto
 
                 result.Breite = CShort(rawImage.Width)
                 result.Höhe = CShort(rawImage.Height)
-                ' Stores the file's last access time.
-                result.DatumGeändert = IO.File.GetLastAccessTime(file)
+                ' Stores the file's last write time.
+                result.DatumGeändert = IO.File.GetLastWriteTime(file)
 
                 If rawImage.Width > rawImage.Height Then
                     Thumbimage = New System.Drawing.Bitmap(Bildgröße, Bildgröße * (rawImage.Height / rawImage.Width), System.Drawing.Imaging.PixelFormat.Format24bppRgb)
                     Dim tgr As Graphics
                     tgr = Graphics.FromImage(Thumbimage)
                     tgr.DrawImage(rawImage, 0, 0, Thumbimage.Width, Thumbimage.Height)
+                    tgr.Dispose()
                 Else
                     Thumbimage = New System.Drawing.Bitmap(Bildgröße * (rawImage.Width / rawImage.Height), Bildgröße, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
                     Dim tgr As Graphics
                     tgr = Graphics.FromImage(Thumbimage)
                     tgr.DrawImage(rawImage, 0, 0, Thumbimage.Width, Thumbimage.Height)
+                    tgr.Dispose()
                 End If
 
                 ' Image.FromFile keeps the file open until the image is disposed, so it is

@@ -294,9 +294,9 @@ Partial Public Class FormMain
                             If IsNothing(bild.BildJpgByte) Then
                                 bild.DatumGeändert = zeile.Item("DatumLetzteÄnderung")
                                 ' The cached bytes are used only when the stored date equals the
-                                ' file's last access time. Otherwise the bytes stay empty and the
+                                ' file's last write time. Otherwise the bytes stay empty and the
                                 ' second pass creates a new thumbnail.
-                                If bild.DatumGeändert = System.IO.File.GetLastAccessTime(bild.Dateiname) Then
+                                If bild.DatumGeändert = System.IO.File.GetLastWriteTime(bild.Dateiname) Then
                                     If Not IsDBNull(zeile.Item("Bild")) Then bild.BildJpgByte = zeile.Item("Bild")
                                     ' The form is told to repaint only for pictures with X2 above
                                     ' zero. The list index travels as UserState.
