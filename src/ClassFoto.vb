@@ -262,6 +262,8 @@ Public Class ClassFoto
                     .ToolStripButtonBearbeiten.Enabled = False
                     .ToolStripButtonDrehenLinks.Enabled = False
                     .ToolStripButtonDrehenRechts.Enabled = False
+                    .BildLinksDrehenToolStripMenuItem.Enabled = False
+                    .BildRechtsDrehenToolStripMenuItem.Enabled = False
                     .ToolStripButtonDrucken.Enabled = False
                     .BearbeitenToolStripMenuItem1.Enabled = False
                     .ToolStripButtonSpeichern.Enabled = False
@@ -434,6 +436,7 @@ Public Class ClassFoto
                     Dim format As New StringFormat
                     format.Alignment = StringAlignment.Center
                     format.LineAlignment = StringAlignment.Far
+                    Dim schrift As New Font("Microsoft Sans Serif", 7)
 
                     z = 0
                     For c = ErstesBild To db.Bilderliste.Count - 1
@@ -466,13 +469,16 @@ Public Class ClassFoto
                                     If bildinfo.Ausgeblendet = True Then
                                         Dim Mybrush As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.LightGray, Color.Gray, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                                         gr.FillRectangle(Mybrush, rec)
+                                        Mybrush.Dispose()
                                     Else
                                         Dim Mybrush As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.FromArgb(187, 215, 255), Color.FromArgb(157, 185, 235), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                                         gr.FillRectangle(Mybrush, rec)
+                                        Mybrush.Dispose()
                                     End If
                                 Else
                                     Dim Mybrush As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.LightGoldenrodYellow, Color.Orange, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                                     gr.FillRectangle(Mybrush, rec)
+                                    Mybrush.Dispose()
                                 End If
 
                                 ' Builds the bitmap from the stored JPEG bytes on first paint and
@@ -500,16 +506,16 @@ Public Class ClassFoto
                                     ' Parentheses around the caption mark a hidden picture that is
                                     ' shown anyway.
                                     If bildinfo.Ausgeblendet = True Then
-                                        gr.DrawString("(" & bildinfo.Titel & ")", New Font("Microsoft Sans Serif", 7), Brushes.Black, rec, format)
+                                        gr.DrawString("(" & bildinfo.Titel & ")", schrift, Brushes.Black, rec, format)
                                     Else
-                                        gr.DrawString(bildinfo.Titel, New Font("Microsoft Sans Serif", 7), Brushes.Black, rec, format)
+                                        gr.DrawString(bildinfo.Titel, schrift, Brushes.Black, rec, format)
                                     End If
                                 Else
 
                                     If bildinfo.Ausgeblendet = True Then
-                                        gr.DrawString("(" & bildinfo.GetName & ")", New Font("Microsoft Sans Serif", 7), Brushes.Black, rec, format)
+                                        gr.DrawString("(" & bildinfo.GetName & ")", schrift, Brushes.Black, rec, format)
                                     Else
-                                        gr.DrawString(bildinfo.GetName, New Font("Microsoft Sans Serif", 7), Brushes.Black, rec, format)
+                                        gr.DrawString(bildinfo.GetName, schrift, Brushes.Black, rec, format)
                                     End If
 
 
@@ -539,6 +545,7 @@ Public Class ClassFoto
                         End Try
 
                     Next
+                    schrift.Dispose()
                 End With
 
             Catch ex As Exception
@@ -738,7 +745,9 @@ Public Class ClassFoto
                 ' GetThumbnailImage returns exactly 20 x 20, so the else branch runs and the
                 ' result is a Bildgröße square. Breite and Höhe here hold 20 x 20, not the file's
                 ' size.
-                Thumbimage = System.Drawing.Image.FromFile(file).GetThumbnailImage(20, 20, Nothing, IntPtr.Zero)
+                Dim quelle As System.Drawing.Image = System.Drawing.Image.FromFile(file)
+                Thumbimage = quelle.GetThumbnailImage(20, 20, Nothing, IntPtr.Zero)
+                quelle.Dispose()
                 result.Breite = CShort(Thumbimage.Width)
                 result.Höhe = CShort(Thumbimage.Height)
                 If Thumbimage.Width > Thumbimage.Height Then
@@ -747,12 +756,14 @@ Public Class ClassFoto
                     Dim tgr As Graphics
                     tgr = Graphics.FromImage(rawImage)
                     tgr.DrawImage(Thumbimage, 0, 0, rawImage.Width, rawImage.Height)
+                    tgr.Dispose()
                 Else
                     rawImage = New System.Drawing.Bitmap(Bildgröße * (Thumbimage.Width / Thumbimage.Height), Bildgröße, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 
                     Dim tgr As Graphics
                     tgr = Graphics.FromImage(rawImage)
                     tgr.DrawImage(Thumbimage, 0, 0, rawImage.Width, rawImage.Height)
+                    tgr.Dispose()
                 End If
 
                 result.Bild = rawImage
@@ -1157,7 +1168,9 @@ Public Class ClassFoto
                     newbild = CreateThumbBild200(dateiname)
                     ' Stores a copy of the new thumbnail, together with its JPEG bytes, for
                     ' saving.
+                    If Not IsNothing(result.Bild) Then result.Bild.Dispose()
                     result.Bild = CType(newbild.Bild.Clone, Image)
+                    newbild.Bild.Dispose()
 
 
                     result.BildJpgByte = db.ImageToBytes(result.Bild)

@@ -366,7 +366,8 @@ Public Class ClassSF
         msg1.ShowDialog()
 
         '*** Rückgabewert ***
-        Return msg1.TextBoxEingabe.Text
+        MSG = msg1.TextBoxEingabe.Text
+        msg1.Dispose()
     End Function
 
 #End Region
@@ -479,7 +480,8 @@ Public Class ClassSF
         'Zahl ist in MB, daher brauch die Zahl nicht verändert werden
         pc.CategoryName = "Memory"
         pc.CounterName = "Available MBytes"
-        Return CInt(pc.NextValue)
+        GetSpeicherMB = CInt(pc.NextValue)
+        pc.Dispose()
     End Function
 
     Public Function ZollinMM(ByVal zoll As Single) As Single
@@ -591,6 +593,8 @@ Public Class ClassSF
                 RKey.DeleteValue(RegKey)
             Catch
                 Return False
+            Finally
+                RKey.Close()
             End Try
 
         End If
@@ -660,6 +664,7 @@ Public Class ClassSF
             k24bit = New Bitmap(CInt(rec.Height * verhaeltnis), CInt(rec.Height), Imaging.PixelFormat.Format24bppRgb)
             With Graphics.FromImage(k24bit)
                 .DrawImage(image, 0, 0, k24bit.Width, k24bit.Height)
+                .Dispose()
             End With
             Return k24bit
         End If
@@ -669,6 +674,7 @@ Public Class ClassSF
         k24bit = New Bitmap(CInt(rec.Width), CInt(rec.Width / verhaeltnis), Imaging.PixelFormat.Format24bppRgb)
         With Graphics.FromImage(k24bit)
             .DrawImage(image, 0, 0, k24bit.Width, k24bit.Height)
+            .Dispose()
         End With
         Return k24bit
 

@@ -48,6 +48,8 @@ Partial Public Class FormMain
             If versuchcounter = 0 Then Exit Do
             If versuchcounter > 0 Then
                 If MessageBox.Show("Der Zugriff auf die Datei wurde verweigert. Wollen Sie es erneut versuchen?", "Dateizugriffsfehler", MessageBoxButtons.YesNo) <> Windows.Forms.DialogResult.Yes Then Exit Do
+                ' Each retry gets three tries again.
+                versuchcounter = 0
             End If
         Loop
         If versuchcounter > 0 Then
