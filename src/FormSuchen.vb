@@ -14,17 +14,12 @@ Public Class FormSuchen
         While (FormMain.BackgroundWorkerSpeichern.IsBusy)
             Application.DoEvents()
         End While
-        ' With both fields empty the dialog stays open and takes input again.
+        ' With both fields empty the dialog stays open with its inputs disabled.
         If TextBoxKey.Text <> "" Or TextBoxTitel.Text <> "" Then
             db.SetPath("suchen")
             db.Suchen(TextBoxTitel.Text, TextBoxKey.Text)
             foto.PaintInit()
             Me.Close()
-        Else
-            status = 0
-            ButtonSuchen.Enabled = True
-            TextBoxTitel.Enabled = True
-            TextBoxKey.Enabled = True
         End If
 
     End Sub
