@@ -105,7 +105,11 @@ Public Class ClassMenü
             ' Set after taking the dialog's settings, so printing is always landscape whatever the
             ' user picked. The document's own page settings hold it; PrinterSettings hands out a copy.
             FormMain.PrintDocument1.DefaultPageSettings.Landscape = True
-            FormMain.PrintDocument1.Print()
+            Try
+                FormMain.PrintDocument1.Print()
+            Catch ex As Exception
+                sf.Fehler(ex.Message, "Drucken")
+            End Try
         End If
     End Sub
 

@@ -178,7 +178,13 @@ Public Class FormDiashow
 
         ' With an empty list nothing is loaded and only the black background is painted.
         If Pos < db.Bilderliste.Count Then
-            Dim tbmp As New System.Drawing.Bitmap(db.Bilderliste(Pos).Dateiname)
+            Dim tbmp As System.Drawing.Bitmap
+            Try
+                tbmp = New System.Drawing.Bitmap(db.Bilderliste(Pos).Dateiname)
+            Catch ex As Exception
+                ' A file that is no image leaves the last picture on screen.
+                Exit Sub
+            End Try
 
             If IsNothing(Bmp) = False Then Bmp.Dispose()
 

@@ -270,6 +270,13 @@ Public Class HauptfensterTests
                       Taste(Keys.ControlKey, True)
                       Klicke(Bild("d2.jpg"))
                       Taste(Keys.ControlKey, False)
+                      ' Without an installed printer, Drucken shows the error.
+                      Antworte(Sub(f) CType(f.AcceptButton, Button).PerformClick())
+                      Antworte(Sub(f)
+                                   Assert.IsType(Of FormFehler)(f)
+                                   f.Close()
+                               End Sub)
+                      Haupt.ToolStripButtonDrucken.PerformClick()
                       ' Mono refuses PrintDocument.Print without an installed printer, so the test runs its page loop.
                       foto.SetBearbeiten()
                       Dim seiten As Integer

@@ -300,12 +300,14 @@ Public Class RegelTests
                       Assert.Equal("d0.jpg,d2.jpg", Namen())
                       Assert.False(File.Exists(Path.Combine(ordner, "d1.jpg")))
                       Assert.True(File.Exists(Path.Combine(ordner, "d2.jpg")))
-                      ' On an empty folder the show has no picture, and closes all the same.
-                      Zeige(NeuerOrdner("RegelTestsDiashowLeer"))
+                      ' A damaged picture is passed over; with no picture made, the show closes all the same.
+                      Dim kaputt = NeuerOrdner("RegelTestsDiashowKaputt")
+                      File.WriteAllText(Path.Combine(kaputt, "k.jpg"), "kein Bild")
+                      Zeige(kaputt)
                       Antworte(Sub(f) f.BeginInvoke(New Action(AddressOf CType(f, FormDiashow).EndeToolStripMenuItem.PerformClick)))
                       Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
                       Haupt.ToolStripButtonDiashow.PerformClick()
-                      Assert.Equal(0, db.Bilderliste.Count)
+                      Assert.Equal(1, db.Bilderliste.Count)
                   End Sub)
     End Sub
 
