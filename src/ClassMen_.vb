@@ -103,8 +103,8 @@ Public Class ClassMenü
         If FormMain.PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             FormMain.PrintDocument1.PrinterSettings = FormMain.PrintDialog1.PrinterSettings
             ' Set after taking the dialog's settings, so printing is always landscape whatever the
-            ' user picked. The document's own page settings hold it; PrinterSettings hands out a copy.
-            FormMain.PrintDocument1.DefaultPageSettings.Landscape = True
+            ' user picked.
+            FormMain.PrintDocument1.PrinterSettings.DefaultPageSettings.Landscape = True
             Try
                 FormMain.PrintDocument1.Print()
             Catch ex As Exception
