@@ -265,18 +265,20 @@ Public Class HauptfensterTests
                           g.FillRectangle(Brushes.Red, 0, 0, 15, 20)
                           links.Save(ordner & "/d2.jpg", Imaging.ImageFormat.Jpeg)
                       End Using
+                      File.WriteAllText(ordner & "/d3.jpg", "kein Bild")
                       Zeige("Drucken")
-                      Klicke(Bild("d1.jpg"))
-                      Taste(Keys.ControlKey, True)
-                      Klicke(Bild("d2.jpg"))
-                      Taste(Keys.ControlKey, False)
-                      ' Without an installed printer, Drucken shows the error.
+                      ' A damaged picture, or no printer at all, ends in the error window.
+                      Klicke(Bild("d3.jpg"))
                       Antworte(Sub(f) CType(f.AcceptButton, Button).PerformClick())
                       Antworte(Sub(f)
                                    Assert.IsType(Of FormFehler)(f)
                                    f.Close()
                                End Sub)
                       Haupt.ToolStripButtonDrucken.PerformClick()
+                      Klicke(Bild("d1.jpg"))
+                      Taste(Keys.ControlKey, True)
+                      Klicke(Bild("d2.jpg"))
+                      Taste(Keys.ControlKey, False)
                       ' Mono refuses PrintDocument.Print without an installed printer, so the test runs its page loop.
                       foto.SetBearbeiten()
                       Dim seiten As Integer
