@@ -1357,7 +1357,13 @@ Public Class ClassFoto
                         End If
                         My.Computer.FileSystem.DeleteFile(result.Dateiname, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
 
-                        MyImage.Save(result.Dateiname, MyImage.RawFormat)
+                        ' Saved in its own format. Mono's TIFF encoder aborts the program on a read
+                        ' TIFF, so a TIFF is still written as JPEG data.
+                        If MyImage.RawFormat.Equals(Imaging.ImageFormat.Tiff) Then
+                            MyImage.Save(result.Dateiname, Imaging.ImageFormat.Jpeg)
+                        Else
+                            MyImage.Save(result.Dateiname, MyImage.RawFormat)
+                        End If
                         IO.File.SetCreationTime(result.Dateiname, datumerstellt)
                         MyImage.Dispose()
 
