@@ -95,7 +95,8 @@ Public Class FormDiashow
 
         'Pos-1 mit -2 da Timer dreht ja schon um eins weiter!
         Pos = Pos - 2
-        If Pos < 0 Then Pos = (Pos + db.Bilderliste.Count) Mod db.Bilderliste.Count
+        ' Wraps round to the last pictures; an empty list stays at 0.
+        If Pos < 0 Then Pos = (Pos + db.Bilderliste.Count) Mod Math.Max(db.Bilderliste.Count, 1)
         CreateBmp()
         Pos = Pos + 1
         If Pos = db.Bilderliste.Count Then Pos = 0

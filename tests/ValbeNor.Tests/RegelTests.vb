@@ -308,6 +308,15 @@ Public Class RegelTests
                       Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
                       Haupt.ToolStripButtonDiashow.PerformClick()
                       Assert.Equal(1, db.Bilderliste.Count)
+                      ' On an empty folder Zurück has nothing to go back to.
+                      Zeige(NeuerOrdner("RegelTestsDiashowLeer"))
+                      Antworte(Sub(f)
+                                   Dim d = CType(f, FormDiashow)
+                                   d.ZurückToolStripMenuItem.PerformClick()
+                                   d.BeginInvoke(New Action(AddressOf d.EndeToolStripMenuItem.PerformClick))
+                               End Sub)
+                      Global.ValbeNor.My.MyProject.Forms.FormDiashow = Nothing
+                      Haupt.ToolStripButtonDiashow.PerformClick()
                   End Sub)
     End Sub
 
