@@ -91,9 +91,10 @@ Public Class FormOptionen
             ElseIf (Not My.Settings.VerzeichnisAlbumStandard) And Me.RadioButtonV1a.Checked Then
                 If MessageBox.Show("Soll das Album wirklich verlagert werden?", "Verzeichnisverlagerung", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                     ' The move target is the default folder under My Pictures.
-                    My.Computer.FileSystem.MoveDirectory(My.Settings.VerzeichnisAlbum, My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis, FileIO.UIOption.AllDialogs)
+                    Dim standard As String = My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis
+                    My.Computer.FileSystem.MoveDirectory(My.Settings.VerzeichnisAlbum, standard, FileIO.UIOption.AllDialogs)
                     My.Settings.VerzeichnisAlbumStandard = True
-                    foto.Datenverzeichnis = My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis
+                    foto.Datenverzeichnis = standard
                     ' An empty VerzeichnisAlbum means no custom album folder is set.
                     My.Settings.VerzeichnisAlbum = ""
                 End If
