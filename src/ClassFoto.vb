@@ -205,7 +205,7 @@ Public Class ClassFoto
     ''' SelectBild must be set first. The rotate commands are enabled only when sf.vollversion is
     ''' True.
     ''' </summary>
-    Property Selekitert() As Boolean
+    Property Selektiert() As Boolean
         Get
             Return bool2
         End Get
@@ -586,7 +586,7 @@ Public Class ClassFoto
                     Verzeichnis = pfad
                     db.SetPath(pfad)
                     ' The selection of the folder left is gone with its list.
-                    Selekitert = False
+                    Selektiert = False
                     ladtoDo = True
                 Else
                     ' With an unchanged path nothing is reloaded; only the selection is cleared
@@ -814,9 +814,9 @@ Public Class ClassFoto
                                     End If
                                 Next
                                 If found = False Then
-                                    Selekitert = False
+                                    Selektiert = False
                                 Else
-                                    Selekitert = True
+                                    Selektiert = True
                                 End If
 
                             Else
@@ -829,10 +829,10 @@ Public Class ClassFoto
                             If Mausdown = True Then
                                 If Strg = False Then DeselektiereAlleBilder()
                                 bildinfo.Selektiert = True
-                                ' SelectBild must be set before Selekitert = True, because that
+                                ' SelectBild must be set before Selektiert = True, because that
                                 ' setter fills the detail fields from SelectBild.
                                 SelectBild = bildinfo
-                                Selekitert = True
+                                Selektiert = True
                                 FormMain.ToolStripStatusLabel1.Text = bildinfo.Dateiname
 
                             End If
@@ -895,7 +895,7 @@ Public Class ClassFoto
                 End If
                 If cnt > db.Bilderliste.Count - 1 Then Exit Do
             Loop
-            Selekitert = False
+            Selektiert = False
 
 
         Catch ex As Exception
@@ -943,7 +943,7 @@ Public Class ClassFoto
                 End If
                 If cnt > db.Bilderliste.Count - 1 Then Exit Do
             Loop
-            Selekitert = False
+            Selektiert = False
 
 
         Catch ex As Exception
@@ -982,7 +982,7 @@ Public Class ClassFoto
         For Each result In db.Bilderliste
             result.Selektiert = False
         Next
-        Selekitert = False
+        Selektiert = False
 
     End Sub
 
@@ -1134,7 +1134,7 @@ Public Class ClassFoto
                     If cnt > db.Bilderliste.Count - 1 Then Exit Do
 
                 Loop
-                Selekitert = False
+                Selektiert = False
 
             End If
 
@@ -1386,7 +1386,7 @@ Public Class ClassFoto
 
     Sub SelektiereAlleBilder()
         ' Resets the detail panel first, so it stays cleared when nothing gets selected.
-        foto.Selekitert = False
+        foto.Selektiert = False
         If db.Bilderliste.Count > 0 Then
 
 
@@ -1402,7 +1402,7 @@ Public Class ClassFoto
             For Each result As Classbild In db.Bilderliste
                 If result.Selektiert = True Then
                     SelectBild = result
-                    Selekitert = True
+                    Selektiert = True
                     Exit For
                 End If
 

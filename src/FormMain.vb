@@ -26,7 +26,7 @@ Partial Public Class FormMain
         Do
             Do
                 Try
-                    If foto.Selekitert And TextBoxBildDateiname.Text <> "" Then
+                    If foto.Selektiert And TextBoxBildDateiname.Text <> "" Then
                         db = New System.IO.FileInfo(foto.SelectBild.Dateiname)
                         ' Renames only when the typed name differs from the current one and no
                         ' file of that name with the same extension already exists.
@@ -74,7 +74,7 @@ Partial Public Class FormMain
     Private Sub TextBoxBildTitel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildTitel.TextChanged
         Dim bild As Classbild
 
-        If foto.Selekitert Then
+        If foto.Selektiert Then
             ' Only typing by the user is copied to the pictures. Text set by code while the box
             ' has no focus leaves the selected pictures unchanged.
             If TextBoxBildTitel.Focused Then
@@ -92,7 +92,7 @@ Partial Public Class FormMain
     Private Sub TextBoxBildKeys_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildKeys.TextChanged
         Dim bild As Classbild
 
-        If foto.Selekitert Then
+        If foto.Selektiert Then
             If TextBoxBildKeys.Focused Then
                 For Each bild In db.Bilderliste
                     If bild.Selektiert Then
@@ -455,7 +455,7 @@ Partial Public Class FormMain
             node.Name = node.Text
         Next
         foto.Init()
-        foto.Selekitert = False
+        foto.Selektiert = False
 
         ' Lizenz throws on stored values of the wrong length, which counts as a refusal.
         Try
@@ -557,7 +557,7 @@ Partial Public Class FormMain
 
     Private Sub PictureBoxAnzeige_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBoxAnzeige.MouseMove
         ' Dragging a selected picture moves it within the view or onto an album.
-        If e.Button = MouseButtons.Left And foto.Mausdown And foto.Selekitert Then
+        If e.Button = MouseButtons.Left And foto.Mausdown And foto.Selektiert Then
             foto.Mausdown = False
             PictureBoxAnzeige.DoDragDrop("FotoMove", DragDropEffects.Move Or DragDropEffects.Copy)
         End If
