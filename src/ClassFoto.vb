@@ -379,28 +379,28 @@ Public Class ClassFoto
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Fehlermeldung-Init", MessageBoxButtons.OK)
         End Try
-        CreateNotesAlbum(FormMain.TreeViewAlbum.Nodes, Datenverzeichnis)
+        CreateNodesAlbum(FormMain.TreeViewAlbum.Nodes, Datenverzeichnis)
 
     End Sub
 
     ''' <summary>
     ''' Recursively adds one tree node per subfolder.
     ''' </summary>
-    Sub CreateNotesAlbum(ByVal nodes As TreeNodeCollection, ByVal Path As String)
+    Sub CreateNodesAlbum(ByVal nodes As TreeNodeCollection, ByVal Path As String)
         Dim files As ReadOnlyCollection(Of String)
         files = My.Computer.FileSystem.GetDirectories(Path)
         Dim result As String
         For Each result In files
-            Dim newnotes As TreeNode
+            Dim newnode As TreeNode
             ' And binds tighter than Or here, so this reads (not Sammelordner And not Eingelesene
             ' Bilder) Or Path <> Datenverzeichnis. The two system folders are hidden only directly
             ' under the album root; folders with those names deeper down still appear in the tree.
             If My.Computer.FileSystem.GetDirectoryInfo(result).Name <> "Sammelordner" And My.Computer.FileSystem.GetDirectoryInfo(result).Name <> "Eingelesene Bilder" Or Path <> Datenverzeichnis Then
 
-                newnotes = _
+                newnode = _
                     nodes.Add(My.Computer.FileSystem.GetDirectoryInfo(result).Name)
                 If My.Computer.FileSystem.GetDirectories(result).Count > 0 Then
-                    CreateNotesAlbum(newnotes.Nodes, result)
+                    CreateNodesAlbum(newnode.Nodes, result)
                 End If
             End If
         Next result
@@ -1012,7 +1012,7 @@ Public Class ClassFoto
     ''' The folder a tree node stands for: the one MoveAlbum moves into and the tree shows.
     ''' </summary>
     Function NodePfad(ByVal node As TreeNode) As String
-        ' Compares the node key (Name), not Text. Nodes added by CreateNotesAlbum have only
+        ' Compares the node key (Name), not Text. Nodes added by CreateNodesAlbum have only
         ' Text set.
         If node.Name = "Eigene Bilder" Then
             If My.Settings.VerzeichnisEinlesenStandard = True Then Return My.Computer.FileSystem.SpecialDirectories.MyPictures

@@ -678,7 +678,7 @@ Partial Public Class FormMain
         If name <> "" Then
             My.Computer.FileSystem.CreateDirectory(foto.Datenverzeichnis & "\" & oben & name)
             TreeViewAlbum.Nodes.Clear()
-            foto.CreateNotesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+            foto.CreateNodesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
             TreeViewAlbum.SelectedNode = SucheNode(TreeViewAlbum.Nodes, oben & name)
         End If
     End Sub
@@ -696,7 +696,7 @@ Partial Public Class FormMain
             If MessageBox.Show("Soll das Album """ & TreeViewAlbum.SelectedNode.Text & """ mit allen Bildern gelöscht werden?", "Löschen", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                 My.Computer.FileSystem.DeleteDirectory(foto.Datenverzeichnis & "\" & TreeViewAlbum.SelectedNode.FullPath, FileIO.DeleteDirectoryOption.DeleteAllContents)
                 TreeViewAlbum.Nodes.Clear()
-                foto.CreateNotesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+                foto.CreateNodesAlbum(TreeViewAlbum.Nodes, foto.Datenverzeichnis)
             End If
         End If
     End Sub

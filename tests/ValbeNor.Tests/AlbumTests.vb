@@ -25,7 +25,7 @@ Public Class AlbumTests
     Private Shared Function Album(ByVal name As String) As TreeNode
         Directory.CreateDirectory(Ordner(name))
         Haupt.TreeViewAlbum.Nodes.Clear()
-        foto.CreateNotesAlbum(Haupt.TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+        foto.CreateNodesAlbum(Haupt.TreeViewAlbum.Nodes, foto.Datenverzeichnis)
         Return Knoten(Haupt.TreeViewAlbum.Nodes, name)
     End Function
 

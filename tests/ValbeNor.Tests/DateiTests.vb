@@ -69,7 +69,7 @@ Public Class DateiTests
         Ausführen(Sub()
                       Directory.CreateDirectory(Path.Combine(Bilderordner, "#SYDENOR-Fotosort#", "DateiTestsAlbum"))
                       Haupt.TreeViewAlbum.Nodes.Clear()
-                      foto.CreateNotesAlbum(Haupt.TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+                      foto.CreateNodesAlbum(Haupt.TreeViewAlbum.Nodes, foto.Datenverzeichnis)
                       Dim node As TreeNode = Nothing
                       For Each n As TreeNode In Haupt.TreeViewAlbum.Nodes
                           If n.Text = "DateiTestsAlbum" Then node = n

@@ -9,7 +9,7 @@ Public Class HauptfensterTests
             NeuesBild(Album, bild)
         Next
         Haupt.TreeViewAlbum.Nodes.Clear()
-        foto.CreateNotesAlbum(Haupt.TreeViewAlbum.Nodes, foto.Datenverzeichnis)
+        foto.CreateNodesAlbum(Haupt.TreeViewAlbum.Nodes, foto.Datenverzeichnis)
     End Function
 
     Private Function Knoten(ByVal name As String) As TreeNode
