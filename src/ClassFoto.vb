@@ -3,10 +3,10 @@ Imports System.IO
 Imports System.Drawing
 
 Public Class ClassFoto
-    Private s1, s2, s3, s4, s5 As String
-    Private i1, i2, i3, i4, i5, i6, i7, i8, i9, i10 As Integer
-    Private bool1, bool2, bool3, bool4, bool5, bool6, bool7, bool8, bool9 As Boolean
-    Private gr1 As System.Drawing.Graphics
+    Private m_Anzeige, m_Verzeichnis, m_Datenverzeichnis As String
+    Private m_Bildgröße, m_BildAnzahl, m_MaxBilder, m_IndexPuffer, m_MaxPuffer, m_IndexWerbung, m_SeiteIndex, m_SeiteLast, m_ErstesBild As Integer
+    Private m_Strg, m_Selektiert, m_Mausdown, m_AbbruchBildersuche, bool5, m_SpeichernToDo, m_SpeichernBilderToDo, m_Shift As Boolean
+    Private m_gr As System.Drawing.Graphics
     Private feldBMP(100) As Bitmap
     Private feldDatei(100) As String
     Private feldSelekt(100) As Boolean
@@ -29,127 +29,127 @@ Public Class ClassFoto
     End Enum
     Property Bildgröße() As Integer
         Get
-            Return i1
+            Return m_Bildgröße
         End Get
         Set(ByVal Value As Integer)
-            i1 = Value
+            m_Bildgröße = Value
         End Set
     End Property
     Property BildAnzahl() As Integer
         Get
-            Return i2
+            Return m_BildAnzahl
         End Get
         Set(ByVal Value As Integer)
-            i2 = Value
+            m_BildAnzahl = Value
         End Set
     End Property
     Property MaxBilder() As Integer
         Get
-            Return i3
+            Return m_MaxBilder
         End Get
         Set(ByVal Value As Integer)
-            i3 = Value
+            m_MaxBilder = Value
         End Set
     End Property
     Property IndexPuffer() As Integer
         Get
-            Return i4
+            Return m_IndexPuffer
         End Get
         Set(ByVal Value As Integer)
-            i4 = Value
+            m_IndexPuffer = Value
         End Set
     End Property
     Property MaxPuffer() As Integer
         Get
-            Return i5
+            Return m_MaxPuffer
         End Get
         Set(ByVal Value As Integer)
-            i5 = Value
+            m_MaxPuffer = Value
         End Set
     End Property
     Property IndexWerbung() As Integer
         Get
-            Return i7
+            Return m_IndexWerbung
         End Get
         Set(ByVal Value As Integer)
-            i7 = Value
+            m_IndexWerbung = Value
         End Set
     End Property
     Property SeiteIndex() As Integer
         Get
-            Return i8
+            Return m_SeiteIndex
         End Get
         Set(ByVal Value As Integer)
-            i8 = Value
+            m_SeiteIndex = Value
         End Set
     End Property
     Property SeiteLast() As Integer
         Get
-            Return i9
+            Return m_SeiteLast
         End Get
         Set(ByVal Value As Integer)
-            i9 = Value
+            m_SeiteLast = Value
         End Set
     End Property
 
     Property ErstesBild() As Integer
         Get
-            Return i10
+            Return m_ErstesBild
         End Get
         Set(ByVal Value As Integer)
-            i10 = Value
+            m_ErstesBild = Value
         End Set
     End Property
 
     Property Anzeige() As String
         Get
-            Return s1
+            Return m_Anzeige
         End Get
         Set(ByVal Value As String)
-            s1 = Value
+            m_Anzeige = Value
         End Set
     End Property
     Property Verzeichnis() As String
         Get
-            Return s2
+            Return m_Verzeichnis
         End Get
         Set(ByVal Value As String)
-            s2 = Value
+            m_Verzeichnis = Value
         End Set
     End Property
     Property Datenverzeichnis() As String
         Get
-            Return s3
+            Return m_Datenverzeichnis
         End Get
         Set(ByVal Value As String)
-            s3 = Value
+            m_Datenverzeichnis = Value
         End Set
     End Property
 
     Property Strg() As Boolean
         Get
-            Return bool1
+            Return m_Strg
         End Get
         Set(ByVal Value As Boolean)
-            bool1 = Value
+            m_Strg = Value
         End Set
     End Property
 
     Property Mausdown() As Boolean
         Get
-            Return bool3
+            Return m_Mausdown
         End Get
         Set(ByVal Value As Boolean)
-            bool3 = Value
+            m_Mausdown = Value
         End Set
     End Property
 
     Property AbbruchBildersuche() As Boolean
         Get
-            Return bool4
+            Return m_AbbruchBildersuche
         End Get
         Set(ByVal Value As Boolean)
-            bool4 = Value
+            m_AbbruchBildersuche = Value
         End Set
     End Property
     ''' <summary>
@@ -177,26 +177,26 @@ Public Class ClassFoto
 
     Property SpeichernToDo() As Boolean
         Get
-            Return bool6
+            Return m_SpeichernToDo
         End Get
         Set(ByVal Value As Boolean)
-            bool6 = Value
+            m_SpeichernToDo = Value
         End Set
     End Property
     Property SpeichernBilderToDo() As Boolean
         Get
-            Return bool7
+            Return m_SpeichernBilderToDo
         End Get
         Set(ByVal Value As Boolean)
-            bool7 = Value
+            m_SpeichernBilderToDo = Value
         End Set
     End Property
     Property Shift() As Boolean
         Get
-            Return bool9
+            Return m_Shift
         End Get
         Set(ByVal Value As Boolean)
-            bool9 = Value
+            m_Shift = Value
         End Set
     End Property
 
@@ -207,11 +207,11 @@ Public Class ClassFoto
     ''' </summary>
     Property Selektiert() As Boolean
         Get
-            Return bool2
+            Return m_Selektiert
         End Get
         Set(ByVal Value As Boolean)
-            bool2 = Value
-            If bool2 = True Then
+            m_Selektiert = Value
+            If m_Selektiert = True Then
                 With FormMain ' Default
                     .ButtonBildAblage.Enabled = True
                     .ButtonBildAlbum.Enabled = True
@@ -318,10 +318,10 @@ Public Class ClassFoto
 
     Property gr() As System.Drawing.Graphics
         Get
-            Return gr1
+            Return m_gr
         End Get
         Set(ByVal value As System.Drawing.Graphics)
-            gr1 = value
+            m_gr = value
         End Set
     End Property
 
@@ -427,8 +427,8 @@ Public Class ClassFoto
 
                 Dim X As Integer
                 Dim Y As Integer
-                Dim c, r As Integer
-                Dim z, s, cnt As Integer
+                Dim c As Integer
+                Dim z As Integer
 
                 With FormMain
                     X = 10
@@ -593,7 +593,6 @@ Public Class ClassFoto
                     ' and the page is recomputed.
                     DeselektiereAlleBilder()
                 End If
-                Dim X As Integer
                 Dim Y As Integer
                 Dim r As Integer
                 Dim cnt1, cnt2, cntb As Integer
