@@ -10,34 +10,34 @@ Public Class ClassDatenbank
     Public BilderlisteSpeichern As New List(Of Classbild)
     Public DsSpeichernXML As New DataSet
     Public DsLadenXML As New DataSet
-    Private s1 As String
-    Private s2 As String
+    Private m_Pfad As String
+    Private m_PfadSpeichernXML As String
     Public CheckPath As New List(Of String)
     ' The message of the last save whose catalogue could not be written, else empty.
     Public SpeichernFehler As String = ""
 
     Public Property Pfad() As String
         Get
-            Return s1
+            Return m_Pfad
         End Get
         Set(ByVal value As String)
-            s1 = value
+            m_Pfad = value
             ' The checks run in order and the first match wins. If none matches, foto.Status keeps
             ' its previous value.
-            If s1 = My.Computer.FileSystem.SpecialDirectories.MyPictures Then foto.Status = ClassFoto.MyStatus.EigeneDatein : Exit Property
-            If s1 = My.Settings.VerzeichnisEinlesen And Not My.Settings.VerzeichnisEinlesenStandard Then foto.Status = ClassFoto.MyStatus.EigeneDatein : Exit Property
-            If s1 = foto.Datenverzeichnis & "\Eingelesene Bilder" Then foto.Status = ClassFoto.MyStatus.Verzeichnis : Exit Property
-            If s1 = foto.Datenverzeichnis & "\Sammelordner" Then foto.Status = ClassFoto.MyStatus.Sammelordner : Exit Property
-            If InStr(s1, "#SYDENOR-Fotosort#") Then foto.Status = ClassFoto.MyStatus.Album : Exit Property
+            If m_Pfad = My.Computer.FileSystem.SpecialDirectories.MyPictures Then foto.Status = ClassFoto.MyStatus.EigeneDatein : Exit Property
+            If m_Pfad = My.Settings.VerzeichnisEinlesen And Not My.Settings.VerzeichnisEinlesenStandard Then foto.Status = ClassFoto.MyStatus.EigeneDatein : Exit Property
+            If m_Pfad = foto.Datenverzeichnis & "\Eingelesene Bilder" Then foto.Status = ClassFoto.MyStatus.Verzeichnis : Exit Property
+            If m_Pfad = foto.Datenverzeichnis & "\Sammelordner" Then foto.Status = ClassFoto.MyStatus.Sammelordner : Exit Property
+            If InStr(m_Pfad, "#SYDENOR-Fotosort#") Then foto.Status = ClassFoto.MyStatus.Album : Exit Property
         End Set
     End Property
 
     Public Property PfadSpeichernXML() As String
         Get
-            Return s2
+            Return m_PfadSpeichernXML
         End Get
         Set(ByVal value As String)
-            s2 = value
+            m_PfadSpeichernXML = value
         End Set
     End Property
 
@@ -61,14 +61,14 @@ Public Class ClassDatenbank
                 End Try
             End If
             ' Album folders are read one level deep only; other folders include all subfolders.
-            If foto.Status = foto.MyStatus.Album Then
+            If foto.Status = ClassFoto.MyStatus.Album Then
                 dateien = My.Computer.FileSystem.GetFiles(Pfad, FileIO.SearchOption.SearchTopLevelOnly, foto.wildcards)
             Else
                 dateien = My.Computer.FileSystem.GetFiles(Pfad, FileIO.SearchOption.SearchAllSubDirectories, foto.wildcards)
             End If
 
             For Each d As String In dateien
-                If foto.Status = foto.MyStatus.EigeneDatein Then
+                If foto.Status = ClassFoto.MyStatus.EigeneDatein Then
                     ' Files whose path contains the data directory setting are not listed.
                     If InStr(d, My.Settings.Datenverzeichnis) = 0 Then D_auf_platte.Add(d)
                 Else
@@ -86,9 +86,8 @@ Public Class ClassDatenbank
             FormFortschritt.Label2.Text = "Checke Dateien"
             For Each p_Datei As String In D_auf_platte
                 FormFortschritt.Erhöhe()
-                If foto.Status <> foto.MyStatus.EigeneDatein Or InStr(p_Datei, My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis) = 0 Then
+                If foto.Status <> ClassFoto.MyStatus.EigeneDatein Or InStr(p_Datei, My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis) = 0 Then
                     Dim gefunden As Boolean = False
-                    gefunden = False
                     For Each d In Bilderliste
                         If d.Dateiname = p_Datei Then
                             gefunden = True
@@ -105,24 +104,24 @@ Public Class ClassDatenbank
                     Next
                     If Not gefunden Then
                         FormFortschritt.Erhöhe()
-                        Dim anland As New Classbild
-                        anland.Dateiname = p_Datei
-                        anland.Datum = File.GetLastWriteTime(p_Datei)
+                        Dim neuesBild As New Classbild
+                        neuesBild.Dateiname = p_Datei
+                        neuesBild.Datum = File.GetLastWriteTime(p_Datei)
                         ' Keeps the earlier of write time and creation time. Example: written
                         ' 2015, created 2020 by a copy, gives 2015.
-                        If File.GetCreationTime(p_Datei) < anland.Datum Then
-                            anland.Datum = File.GetCreationTime(p_Datei)
+                        If File.GetCreationTime(p_Datei) < neuesBild.Datum Then
+                            neuesBild.Datum = File.GetCreationTime(p_Datei)
                         End If
-                        anland.Key = ""
-                        anland.Bild = Nothing
-                        anland.Checked = True
+                        neuesBild.Key = ""
+                        neuesBild.Bild = Nothing
+                        neuesBild.Checked = True
                         If Pfad = My.Computer.FileSystem.SpecialDirectories.MyPictures Then
-                            If InStr(anland.Dateiname, My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis) = 0 Then
-                                Bilderliste.Add(anland)
+                            If InStr(neuesBild.Dateiname, My.Computer.FileSystem.SpecialDirectories.MyPictures & "\" & My.Settings.Datenverzeichnis) = 0 Then
+                                Bilderliste.Add(neuesBild)
                                 foto.SpeichernToDo = True
                             End If
                         Else
-                            Bilderliste.Add(anland)
+                            Bilderliste.Add(neuesBild)
                             foto.SpeichernToDo = True
                         End If
                     End If
@@ -359,14 +358,10 @@ Public Class ClassDatenbank
     ''' </summary>
     Public Sub MovePosition(ByVal von As Integer, ByVal nach As Integer)
         If von <> nach Then
-            Dim i As Classbild = Bilderliste.Item(von).Clone
-            i.Selektiert = True
+            Dim bild As Classbild = Bilderliste.Item(von).Clone
+            bild.Selektiert = True
             Bilderliste.Remove(Bilderliste.Item(von))
-            If von < nach Then
-                Bilderliste.Insert(nach, i)
-            Else
-                Bilderliste.Insert(nach, i)
-            End If
+            Bilderliste.Insert(nach, bild)
         End If
     End Sub
 
