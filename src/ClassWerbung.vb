@@ -1,55 +1,55 @@
 Public Class ClassWerbung
 #Region "Feld"
-    Private s1 As String
-    Private s2 As String
-    Private s3 As String
-    Private s4 As String
-    Private img1 As Image
+    Private m_Text As String
+    Private m_Link As String
+    Private m_Titel As String
+    Private m_Bilddatei As String
+    Private m_Bild As Image
 #End Region
 
 #Region "Property"
     Public Property Text() As String
         Get
-            Return s1
+            Return m_Text
         End Get
         Set(ByVal Value As String)
-            s1 = Value
+            m_Text = Value
         End Set
     End Property
 
     Public Property Link() As String
         Get
-            Return s2
+            Return m_Link
         End Get
         Set(ByVal Value As String)
-            s2 = Value
+            m_Link = Value
         End Set
     End Property
 
     Public Property Titel() As String
         Get
-            Return s3
+            Return m_Titel
         End Get
         Set(ByVal Value As String)
-            s3 = Value
+            m_Titel = Value
         End Set
     End Property
 
     Public Property Bilddatei() As String
         Get
-            Return s4
+            Return m_Bilddatei
         End Get
         Set(ByVal Value As String)
-            s4 = Value
+            m_Bilddatei = Value
         End Set
     End Property
 
     Public Property Bild() As Image
         Get
-            Return img1
+            Return m_Bild
         End Get
         Set(ByVal Value As Image)
-            img1 = Value
+            m_Bild = Value
         End Set
     End Property
 
