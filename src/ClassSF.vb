@@ -11,45 +11,44 @@ Public Class ClassSF
 
 #Region "Daten"
     'Umwandeln
-    Private i1 As Integer
+    Private m_ProgrammWort As Integer
     Private i2 As Integer
-    Private i3 As Single
-    Private i4 As Integer
-    Private s1 As String
-    Private s2 As String
-    Private s3 As String
-    Private s4 As String
-    Private s5 As String
-    Private s6 As String
-    Private s7 As String
-    Private s8 As String
-    Private s9 As String
-    Private s10 As String
-    Private s11 As String
-    Private s12 As String
-    Private s13 As String
+    Private m_Preis As Single
+    Private m_WartezeitStartfenster As Integer
+    Private m_ProgrammName As String
+    Private m_ProgrammVersion As String
+    Private m_ProgrammExtension As String
+    Private m_PfadProgramm As String
+    Private m_PfadEigeneDateien As String
+    Private m_PfadEigeneBilder As String
+    Private m_PfadTemp As String
+    Private m_PfadCurrent As String
+    Private m_PfadDaten As String
+    Private m_PfadDatenBackup As String
+    Private m_ProgrammRegKey As String
+    Private m_FileSelect As String
+    Private m_FileStandard As String
     Private s14 As String
     Private s15 As String
     Private s16 As String
-    Private s17 As String
     'Umwandeln
     Private bool1
     Private bool2
     Private bool3
-    Private bool4
-    Private bool5
-    Private bool6
-    Private bool7
-    Private bool8
+    Private m_MeinungSendenNichtAnzeigen
+    Private m_Deutsch
+    Private m_Englisch
+    Private m_Test
+    Private m_FileImmerSpeichern
 #End Region
 
 #Region "Property"
     Public Property ProgrammWort() As Integer
         Get
-            Return i1
+            Return m_ProgrammWort
         End Get
         Set(ByVal Value As Integer)
-            i1 = Value
+            m_ProgrammWort = Value
         End Set
     End Property
 
@@ -64,145 +63,145 @@ Public Class ClassSF
 
     Public Property preis() As Single
         Get
-            Return i3
+            Return m_Preis
         End Get
         Set(ByVal Value As Single)
-            i3 = Value
+            m_Preis = Value
         End Set
     End Property
 
     Public Property WartezeitStartfenster() As Integer
         Get
-            Return i4
+            Return m_WartezeitStartfenster
         End Get
         Set(ByVal Value As Integer)
-            i4 = Value
+            m_WartezeitStartfenster = Value
         End Set
     End Property
 
     Public Property ProgrammName() As String
         Get
-            Return s1
+            Return m_ProgrammName
         End Get
         Set(ByVal Value As String)
-            s1 = Value
+            m_ProgrammName = Value
         End Set
     End Property
 
     Public Property ProgrammVersion() As String
         Get
-            Return s2
+            Return m_ProgrammVersion
         End Get
         Set(ByVal Value As String)
-            s2 = Value
+            m_ProgrammVersion = Value
         End Set
     End Property
 
     Public Property ProgrammExtension() As String
         Get
-            Return s3
+            Return m_ProgrammExtension
         End Get
         Set(ByVal Value As String)
-            s3 = Value
+            m_ProgrammExtension = Value
         End Set
     End Property
 
     Public Property PfadProgramm() As String
         Get
-            Return s4
+            Return m_PfadProgramm
         End Get
         Set(ByVal Value As String)
-            s4 = Value
+            m_PfadProgramm = Value
         End Set
     End Property
 
     Public Property PfadEigeneDateien() As String
         Get
-            Return s5
+            Return m_PfadEigeneDateien
         End Get
         Set(ByVal Value As String)
-            s5 = Value
+            m_PfadEigeneDateien = Value
         End Set
     End Property
 
     Public Property PfadEigeneBilder() As String
         Get
-            Return s6
+            Return m_PfadEigeneBilder
         End Get
         Set(ByVal Value As String)
-            s6 = Value
+            m_PfadEigeneBilder = Value
         End Set
     End Property
 
     Public Property PfadTemp() As String
         Get
-            Return s7
+            Return m_PfadTemp
         End Get
         Set(ByVal Value As String)
-            s7 = Value
+            m_PfadTemp = Value
         End Set
     End Property
 
     Public Property PfadCurrent() As String
         Get
-            Return s8
+            Return m_PfadCurrent
         End Get
         Set(ByVal Value As String)
-            s8 = Value
+            m_PfadCurrent = Value
         End Set
     End Property
 
     Public Property PfadDaten() As String
         Get
-            Return s9
+            Return m_PfadDaten
         End Get
         Set(ByVal Value As String)
-            s9 = Value
-            If Directory.Exists(s9) = False Then
-                Directory.CreateDirectory(s9)
+            m_PfadDaten = Value
+            If Directory.Exists(m_PfadDaten) = False Then
+                Directory.CreateDirectory(m_PfadDaten)
             End If
         End Set
     End Property
 
     Public Property PfadDatenBackup() As String
         Get
-            Return s10
+            Return m_PfadDatenBackup
         End Get
         Set(ByVal Value As String)
-            s10 = Value
-            If Directory.Exists(s10) = False Then
-                Directory.CreateDirectory(s10)
+            m_PfadDatenBackup = Value
+            If Directory.Exists(m_PfadDatenBackup) = False Then
+                Directory.CreateDirectory(m_PfadDatenBackup)
             End If
         End Set
     End Property
 
     Public Property ProgrammRegKey() As String
         Get
-            Return s11
+            Return m_ProgrammRegKey
         End Get
         Set(ByVal Value As String)
-            s11 = Value
-            If Directory.Exists(s11) = False Then
-                Directory.CreateDirectory(s11)
+            m_ProgrammRegKey = Value
+            If Directory.Exists(m_ProgrammRegKey) = False Then
+                Directory.CreateDirectory(m_ProgrammRegKey)
             End If
         End Set
     End Property
 
     Public Property FileSelect() As String
         Get
-            Return s12
+            Return m_FileSelect
         End Get
         Set(ByVal Value As String)
-            s12 = Value
+            m_FileSelect = Value
         End Set
     End Property
 
     Public Property FileStandard() As String
         Get
-            Return s13
+            Return m_FileStandard
         End Get
         Set(ByVal Value As String)
-            s13 = Value
+            m_FileStandard = Value
         End Set
     End Property
 
@@ -263,46 +262,46 @@ Public Class ClassSF
 
     Public Property MeinungSendenNichtAnzeigen() As Boolean
         Get
-            Return bool4
+            Return m_MeinungSendenNichtAnzeigen
         End Get
         Set(ByVal Value As Boolean)
-            bool4 = Value
+            m_MeinungSendenNichtAnzeigen = Value
         End Set
     End Property
 
     Public Property deutsch() As Boolean
         Get
-            Return bool5
+            Return m_Deutsch
         End Get
         Set(ByVal Value As Boolean)
-            bool5 = Value
+            m_Deutsch = Value
         End Set
     End Property
 
     Public Property englisch() As Boolean
         Get
-            Return bool6
+            Return m_Englisch
         End Get
         Set(ByVal Value As Boolean)
-            bool6 = Value
+            m_Englisch = Value
         End Set
     End Property
 
     Public Property test() As Boolean
         Get
-            Return bool7
+            Return m_Test
         End Get
         Set(ByVal Value As Boolean)
-            bool7 = Value
+            m_Test = Value
         End Set
     End Property
 
     Public Property FileImmerSpeichern() As Boolean
         Get
-            Return bool8
+            Return m_FileImmerSpeichern
         End Get
         Set(ByVal Value As Boolean)
-            bool8 = Value
+            m_FileImmerSpeichern = Value
         End Set
     End Property
 
