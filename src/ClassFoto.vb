@@ -1163,8 +1163,7 @@ Public Class ClassFoto
         Try
             For Each result As Classbild In db.Bilderliste
                 If result.Dateiname = dateiname Then
-                    Dim newbild As New Classbild
-                    newbild = CreateThumbBild200(dateiname)
+                    Dim newbild As Classbild = CreateThumbBild200(dateiname)
                     ' Stores a copy of the new thumbnail, together with its JPEG bytes, for
                     ' saving.
                     If Not IsNothing(result.Bild) Then result.Bild.Dispose()

@@ -517,7 +517,6 @@ Public Class ClassSF
     End Function
 
     Public Function FarbeHeller(ByVal farbe As Color, ByVal stärke As Integer) As Color
-        Dim neueFarbe As Color
         Dim R As Integer = farbe.R + stärke
         If R > 255 Then R = 255
         If R < 0 Then R = 0
@@ -527,8 +526,7 @@ Public Class ClassSF
         Dim B As Integer = farbe.B + stärke
         If B > 255 Then B = 255
         If B < 0 Then B = 0
-        neueFarbe = Color.FromArgb(R, G, B)
-        Return neueFarbe
+        Return Color.FromArgb(R, G, B)
     End Function
 
     Public Function RegistrySet(ByVal RegSub As String, ByVal RegKey As String, ByVal RegValue As String) As Boolean
@@ -778,9 +776,7 @@ Public Class ClassSF
     End Sub
 
     Public Sub pause(ByVal Sekunden)
-        Dim warten As New DateTime
-        warten = Nothing
-        warten = Now.AddSeconds(Sekunden)
+        Dim warten As DateTime = Now.AddSeconds(Sekunden)
         Do Until warten <= Now()
             My.Application.DoEvents() 'solange darf das Programm etwas anders machen
         Loop

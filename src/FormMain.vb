@@ -328,8 +328,7 @@ Partial Public Class FormMain
                     If BackgroundWorkerLaden.CancellationPending Then Exit Do
                     bild = db.Bilderliste.Item(z)
                     If IsNothing(bild.BildJpgByte) And (Not bild.Ausgeblendet Or AusgeblendeteBilderToolStripMenuItem.Checked) Then
-                        Dim thumb As New Classbild
-                        thumb = foto.CreateThumbBild200(bild.Dateiname)
+                        Dim thumb As Classbild = foto.CreateThumbBild200(bild.Dateiname)
                         bild.Bild = CType(thumb.Bild.Clone, Image)
                         bild.Breite = thumb.Breite
                         bild.Höhe = thumb.Höhe
@@ -379,8 +378,6 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub BackgroundWorkerLaden_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerLaden.RunWorkerCompleted
-        Dim cancel As Object = e.Cancelled
-
         PictureBoxAnzeige.Refresh()
     End Sub
 

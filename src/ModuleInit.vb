@@ -13,7 +13,7 @@ Module ModuleInit
     Sub main()
 
         ' Replaces the sf instance created by the field initializer.
-        sf = New classsf()
+        sf = New ClassSF()
         sf.preis = My.Settings.preis
 
         'Initialisiere Dataset

@@ -105,11 +105,8 @@ Public Class Classbild
     End Sub
 
     Public Function CompareTo(ByVal obj As Object) As Integer Implements System.IComparable.CompareTo
-        Dim diese As Classbild = Me
         ' Sorts by Datum ascending; obj must be a Classbild.
         Dim anderes As Classbild = CType(obj, Classbild)
-        CompareTo = diese.Datum.CompareTo(anderes.Datum)
-        If CompareTo = 0 Then Return diese.Datum.CompareTo(anderes.Datum)
-        Return CompareTo
+        Return Me.Datum.CompareTo(anderes.Datum)
     End Function
 End Class
