@@ -1050,15 +1050,15 @@ Public Class ClassFoto
                     If bildinfo.Dateiname <> Replace(neuname, "\", IO.Path.DirectorySeparatorChar) Then
 
 
-                        ' Finds a free name by adding -001, -002 and so on. Dos keeps the base
+                        ' Finds a free name by adding -001, -002 and so on. Basisname keeps the base
                         ' name so suffixes do not pile up; if bild.jpg exists the file becomes
                         ' bild-001.jpg.
                         Dim Counter As Integer = 0
-                        Dim Dos As String
-                        Dos = neuname
+                        Dim Basisname As String
+                        Basisname = neuname
                         Do While System.IO.File.Exists(neuname)
                             Counter = Counter + 1
-                            neuname = Left(Dos, Len(Dos) - Len(MyFileinfo.Extension)) & "-" & Counter.ToString("000") & MyFileinfo.Extension
+                            neuname = Left(Basisname, Len(Basisname) - Len(MyFileinfo.Extension)) & "-" & Counter.ToString("000") & MyFileinfo.Extension
                         Loop
                         If System.IO.File.Exists(neuname) = False Then ' sobald ein gleicher Dateiname vorhanden ist nichts machen
                             If Datenverzeichnis & "\" & node.FullPath <> MyFileinfo.DirectoryName Then

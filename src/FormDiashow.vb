@@ -119,15 +119,15 @@ Public Class FormDiashow
         Timer1.Stop()
         Try
             ' The picture on screen is at Pos - 1, wrapping to the last index when Pos is 0.
-            Dim tmp = Pos - 1
-            If tmp < 0 Then tmp = db.Bilderliste.Count - 1
-            File = New IO.FileInfo(db.Bilderliste(tmp).Dateiname)
+            Dim angezeigt = Pos - 1
+            If angezeigt < 0 Then angezeigt = db.Bilderliste.Count - 1
+            File = New IO.FileInfo(db.Bilderliste(angezeigt).Dateiname)
             SaveFileDialog1.DefaultExt = File.Extension
             SaveFileDialog1.CheckPathExists = True
             SaveFileDialog1.FileName = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & File.Name
             SaveFileDialog1.Filter = "Bildfile (*" & File.Extension & ")|*" & File.Extension & "."
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                My.Computer.FileSystem.CopyFile(db.Bilderliste(tmp).Dateiname, SaveFileDialog1.FileName, True)
+                My.Computer.FileSystem.CopyFile(db.Bilderliste(angezeigt).Dateiname, SaveFileDialog1.FileName, True)
             End If
         Catch ex As Exception
             sf.Fehler("Fehler beim Speichern", ex.Message)
@@ -150,10 +150,10 @@ Public Class FormDiashow
         Timer1.Stop()
         Try
             ' The picture on screen is at Pos - 1, wrapping to the last index when Pos is 0.
-            Dim tmp = Pos - 1
-            If tmp < 0 Then tmp = db.Bilderliste.Count - 1
+            Dim angezeigt = Pos - 1
+            If angezeigt < 0 Then angezeigt = db.Bilderliste.Count - 1
             ' Contains keeps each file name in the list only once.
-            If Not Löschen.Contains(db.Bilderliste(tmp).Dateiname) Then Löschen.Add(db.Bilderliste(tmp).Dateiname)
+            If Not Löschen.Contains(db.Bilderliste(angezeigt).Dateiname) Then Löschen.Add(db.Bilderliste(angezeigt).Dateiname)
         Catch ex As Exception
             sf.Fehler("Fehler beim Löschen", ex.Message)
         End Try

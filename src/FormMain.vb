@@ -17,7 +17,7 @@ Partial Public Class FormMain
 
     Private Sub TextBoxBildDateiname_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildDateiname.LostFocus
         Dim versuchcounter As Integer
-        Dim db As System.IO.FileInfo
+        Dim datei As System.IO.FileInfo
 
 
         ' The inner loop tries the rename up to three times and stops early once a try succeeds,
@@ -27,14 +27,14 @@ Partial Public Class FormMain
             Do
                 Try
                     If foto.Selektiert And TextBoxBildDateiname.Text <> "" Then
-                        db = New System.IO.FileInfo(foto.SelectBild.Dateiname)
+                        datei = New System.IO.FileInfo(foto.SelectBild.Dateiname)
                         ' Renames only when the typed name differs from the current one and no
                         ' file of that name with the same extension already exists.
-                        If db.Name <> TextBoxBildDateiname.Text & db.Extension And Not File.Exists(db.DirectoryName & "\" & TextBoxBildDateiname.Text & db.Extension) Then
-                            My.Computer.FileSystem.RenameFile(foto.SelectBild.Dateiname, TextBoxBildDateiname.Text & db.Extension)
+                        If datei.Name <> TextBoxBildDateiname.Text & datei.Extension And Not File.Exists(datei.DirectoryName & "\" & TextBoxBildDateiname.Text & datei.Extension) Then
+                            My.Computer.FileSystem.RenameFile(foto.SelectBild.Dateiname, TextBoxBildDateiname.Text & datei.Extension)
                             ' RenameFile takes only the new name, so the stored full path is
                             ' rebuilt from the old directory.
-                            foto.SelectBild.Dateiname = db.DirectoryName & "\" & TextBoxBildDateiname.Text & db.Extension
+                            foto.SelectBild.Dateiname = datei.DirectoryName & "\" & TextBoxBildDateiname.Text & datei.Extension
                             PictureBoxAnzeige.Refresh()
                         End If
                         ' Marked for saving even when no rename happened.
@@ -53,11 +53,11 @@ Partial Public Class FormMain
             End If
         Loop
         If versuchcounter > 0 Then
-            db = New System.IO.FileInfo(foto.SelectBild.Dateiname)
+            datei = New System.IO.FileInfo(foto.SelectBild.Dateiname)
             ' The rename was given up, so the box shows the current name again without its
             ' extension. For example, "urlaub.jpg" has 10 characters, minus 4 for ".jpg", which
             ' gives "urlaub".
-            TextBoxBildDateiname.Text = Strings.Left(db.Name, Len(db.Name) - Len(db.Extension))
+            TextBoxBildDateiname.Text = Strings.Left(datei.Name, Len(datei.Name) - Len(datei.Extension))
         End If
     End Sub
     Private Sub TextBoxBildDateiname_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxBildDateiname.TextChanged
