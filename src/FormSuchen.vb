@@ -14,7 +14,7 @@ Public Class FormSuchen
         While (FormMain.BackgroundWorkerSpeichern.IsBusy)
             Application.DoEvents()
         End While
-        ' With both fields empty the dialog stays open with its inputs disabled.
+        ' With both fields empty nothing is searched; the button's DialogResult closes the dialog.
         If TextBoxKey.Text <> "" Or TextBoxTitel.Text <> "" Then
             db.SetPath("suchen")
             db.Suchen(TextBoxTitel.Text, TextBoxKey.Text)
