@@ -104,7 +104,7 @@ Public Class DateiTests
                   End Sub)
     End Sub
 
-    ' Issue 7: SetKey on a two-level album path, bildVerkleinern, pixelInMillimeter, RegistryDelete.
+    ' SetKey on a two-level album path, bildVerkleinern, pixelInMillimeter, RegistryDelete.
     <Fact>
     Public Sub HilfsfunktionenLiefernDieBeispielwerte()
         Ausführen(Sub()
@@ -122,7 +122,7 @@ Public Class DateiTests
                   End Sub)
     End Sub
 
-    ' Issue 8: recEinpassen, rundeAuf, stringSave, GetRow, and Lizenz with a wrong code.
+    ' recEinpassen, rundeAuf, stringSave, GetRow, and Lizenz with a wrong code.
     <Fact>
     Public Sub ClassSFRegelnUndLizenzVerweigertFalschenCode()
         Ausführen(Sub()
