@@ -234,7 +234,8 @@ Public Class ClassDatenbank
                     ' Bild back typed.
                     DsSpeichernXML.Tables("Bilder").WriteXml(PfadSpeichernXML & "\SYDENOR-Thumb.xml", XmlWriteMode.WriteSchema)
                 Catch ex As Exception
-                    SpeichernFehler = ex.Message
+                    ' A catalogue whose folder the user has deleted is not missed.
+                    If My.Computer.FileSystem.DirectoryExists(PfadSpeichernXML) Then SpeichernFehler = ex.Message
                 End Try
             End If
 

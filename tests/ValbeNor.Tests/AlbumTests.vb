@@ -73,8 +73,10 @@ Public Class AlbumTests
     <Fact>
     Public Sub LöschenNachJaEntferntOrdnerUndKnotenNachNeinNicht()
         Ausführen(Sub()
-                      Haupt.TreeViewAlbum.SelectedNode = Album("AlbumTestsWeg")
+                      Dim node As TreeNode = Album("AlbumTestsWeg")
                       NeuesBild(Ordner("AlbumTestsWeg"), "a.jpg")
+                      ' The album is shown with its catalogue still to be saved; deleting it brings no error window.
+                      Haupt.TreeViewAlbum.SelectedNode = node
                       Warten()
                       Antworte(Sub(f) f.DialogResult = DialogResult.No)
                       Haupt.ContextLöschenToolStripMenuItem.PerformClick()
